@@ -1,0 +1,4 @@
+Imports System.Runtime.InteropServices
+
+' Strings cross to coredll as UTF-16, as on the device.
+<Module: DefaultCharSet(CharSet.Unicode)>
