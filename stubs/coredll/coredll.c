@@ -411,6 +411,17 @@ static Key *key_of(DWORD hKey)
     return i < 0 ? NULL : &keys[i];
 }
 
+/* The named value of an open key; *k is NULL when the handle is bad. */
+static Value *value_of(DWORD hKey, const WCHAR *lpValueName, Key **k)
+{
+    *k = key_of(hKey);
+    if (!*k) return NULL;
+    char *name = utf8_from16(lpValueName, -1);
+    Value *v = find_value(*k, name);
+    free(name);
+    return v;
+}
+
 /* ---------------------------------------------------------------- registry API */
 
 int32_t RegOpenKeyEx(DWORD hKey, const WCHAR *lpSubKey, DWORD ulOptions, DWORD samDesired, DWORD *phkResult)
@@ -450,12 +461,9 @@ int32_t RegCloseKey(DWORD hKey)
 
 int32_t RegQueryValueEx(DWORD hKey, const WCHAR *lpValueName, DWORD *lpReserved, DWORD *lpType, uint8_t *lpData, DWORD *lpcbData)
 {
-    Key *k = key_of(hKey);
-    if (!k) return ERROR_INVALID_HANDLE;
-    char *name = utf8_from16(lpValueName, -1);
-    Value *v = find_value(k, name);
-    free(name);
-    if (!v) return ERROR_FILE_NOT_FOUND;
+    Key *k;
+    Value *v = value_of(hKey, lpValueName, &k);
+    if (!v) return k ? ERROR_FILE_NOT_FOUND : ERROR_INVALID_HANDLE;
     if (lpType) *lpType = v->type;
     if (!lpcbData) return lpData ? ERROR_INVALID_PARAMETER : ERROR_SUCCESS;
     DWORD room = *lpcbData;
@@ -483,12 +491,9 @@ int32_t RegSetValueExW(DWORD hKey, const WCHAR *lpValueName, DWORD Reserved, DWO
 
 int32_t RegDeleteValue(DWORD hKey, const WCHAR *lpValueName)
 {
-    Key *k = key_of(hKey);
-    if (!k) return ERROR_INVALID_HANDLE;
-    char *name = utf8_from16(lpValueName, -1);
-    Value *v = find_value(k, name);
-    free(name);
-    if (!v) return ERROR_FILE_NOT_FOUND;
+    Key *k;
+    Value *v = value_of(hKey, lpValueName, &k);
+    if (!v) return k ? ERROR_FILE_NOT_FOUND : ERROR_INVALID_HANDLE;
     free(v->name);
     free(v->data);
     *v = k->vals[--k->nvals];
