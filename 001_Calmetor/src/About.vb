@@ -110,21 +110,6 @@ Partial Public Class About
 
     End Function
 
-    Private Function GetIcon(ByVal name As String) As Icon
-        Dim iconImage As Icon
-        Dim Assembly As Assembly
-        Dim input As Stream
-
-        Assembly = System.Reflection.Assembly.GetExecutingAssembly
-        ' The resource name is assembly name, dot, name, ".ico". For example, an assembly named
-        ' App with "home" gives "App.home.ico".
-        input = Assembly.GetManifestResourceStream(Assembly.GetName.Name & "." & name & ".ico")
-        iconImage = New Icon(input)
-
-        Return iconImage
-
-    End Function
-
     Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
 
         Dim path As String

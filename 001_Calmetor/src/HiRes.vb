@@ -78,7 +78,7 @@ Public Class HiRes
                 ' font size.
                 If tipo Is GetType(TextBox) Or tipo Is GetType(Label) Or _
                  tipo Is GetType(Button) Or tipo Is GetType(CheckBox) Or tipo Is GetType(RadioButton) Or tipo Is GetType(ComboBox) Then
-                    objeto.Font = New Font(objeto.Font.Name, objeto.Font.Size * escala, objeto.Font.Style)
+                    objeto.Font = New System.Drawing.Font(objeto.Font.Name, objeto.Font.Size * escala, objeto.Font.Style)
                 End If
             End If
         End If
@@ -136,12 +136,12 @@ Public Class HiRes
     End Function
     'Esto viene muy bien para ajustar la pantalla a portrait
     Public Shared Sub MantienePortrait()
-        Dim modo As ScreenOrientation.ScreenMode
+        Dim modo As RtScr.ScreenOrientation.ScreenMode
         ' Rotation happens only while a form has focus and the screen is wider than tall.
         If Not tengofoco Then Exit Sub
         If Screen.PrimaryScreen.Bounds.Width > Screen.PrimaryScreen.Bounds.Height Then
-            modo = New ScreenOrientation.ScreenMode
-            modo.ChangeMode(ScreenOrientation.Angle.Normal)
+            modo = New RtScr.ScreenOrientation.ScreenMode
+            modo.ChangeMode(RtScr.ScreenOrientation.Angle.Normal)
         End If
     End Sub
     ''' <summary>

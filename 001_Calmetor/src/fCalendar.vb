@@ -82,7 +82,7 @@ Public Class fCalendar
         Dim k As Boolean = True, l As Long = 571473982
 
         Dim ActiveTimes As UInteger = CUInt(l)
-        Dim CalReg As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Calendar\ActiveTimes") 'Can ensure no Key...
+        Dim CalReg As RegistryKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Calendar\ActiveTimes") 'Can ensure no Key...
         Try
             If CalReg.ValueCount > 0 Then
                 k = True
@@ -106,7 +106,7 @@ Public Class fCalendar
         Dim nnn As Decimal = Val("&H" + Mid(hx, 7, 2))
         ' Keeps only the last 8 binary digits. Position 1 (the top bit) is ignored, and positions
         ' 2 to 8 map Saturday down to Sunday.
-        Dim y As String = Right(LongToBinary(CLng(nnn), True), 8)
+        Dim y As String = Microsoft.VisualBasic.Right(LongToBinary(CLng(nnn), True), 8)
 
         Dim sfree As Integer
         sfree = Val(Mid(y, 2, 1)) '8 - sábado
@@ -176,7 +176,7 @@ Public Class fCalendar
         ' "2210003E" for the 8-to-17 example.
         x = x + Hex(BinaryToLong(y)).PadLeft(2, "0")
         ActiveTimes = CUInt("&H" + x.TrimEnd)
-        Dim calReg As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Calendar\ActiveTimes")
+        Dim calReg As RegistryKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Calendar\ActiveTimes")
         calReg.SetValue("ActiveTimes", ActiveTimes)
         calReg.Close()
         '

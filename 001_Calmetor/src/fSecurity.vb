@@ -77,7 +77,7 @@ Public Class fSecurity
             CheckBoxEx1.ForeColor = Color.Gray
             CheckBoxEx1.Enabled = False
         Else
-            Key = Registry.LocalMachine.CreateSubKey("ControlPanel\AdminPassword")
+            Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\AdminPassword")
             ' Unlike the other icons, AdminPassword counts as hidden for any non-zero Hide value.
             ' The others count as hidden only when Hide is exactly 1, so a value of 2 leaves their
             ' boxes unchecked.
@@ -89,7 +89,7 @@ Public Class fSecurity
             End If
         End If
 
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\About")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\About")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
             'Esta oculto
             CheckBoxEx2.Checked = True
@@ -98,7 +98,7 @@ Public Class fSecurity
             CheckBoxEx2.Checked = False
         End If
 
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Owner")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Owner")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
             'Esta oculto
             CheckBoxEx3.Checked = True
@@ -107,7 +107,7 @@ Public Class fSecurity
             CheckBoxEx3.Checked = False
         End If
 
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Buttons")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Buttons")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
             'Esta oculto
             CheckBoxEx4.Checked = True
@@ -116,7 +116,7 @@ Public Class fSecurity
             CheckBoxEx4.Checked = False
         End If
 
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Menus")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Menus")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
             'Esta oculto
             CheckBoxEx5.Checked = True
@@ -125,7 +125,7 @@ Public Class fSecurity
             CheckBoxEx5.Checked = False
         End If
 
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Today")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Today")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
             'Esta oculto
             CheckBoxEx6.Checked = True
@@ -134,7 +134,7 @@ Public Class fSecurity
             CheckBoxEx6.Checked = False
         End If
 
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Password")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Password")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
             'Esta oculto
             CheckBoxEx7.Checked = True
@@ -143,7 +143,7 @@ Public Class fSecurity
             CheckBoxEx7.Checked = False
         End If
 
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Connections")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Connections")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
             'Esta oculto
             CheckBoxEx8.Checked = True
@@ -155,7 +155,7 @@ Public Class fSecurity
         ' Beam is read only when the OS major version is 4 or higher. Below that its box is
         ' cleared and disabled, so its Click handler cannot run there.
         If Environment.OSVersion.Version.Major >= 4 Then
-            Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Beam")
+            Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Beam")
             If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
                 'Esta oculto
                 CheckBoxEx9.Checked = True
@@ -169,7 +169,7 @@ Public Class fSecurity
             CheckBoxEx9.Enabled = False
         End If
 
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Network")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Network")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
             'Esta oculto
             CheckBoxEx10.Checked = True
@@ -241,7 +241,7 @@ Public Class fSecurity
     ''' </summary>
     Private Sub CheckBoxEx1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx1.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\AdminPassword")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\AdminPassword")
         If CheckBoxEx1.Checked = False Then
             Key.DeleteValue("Redirect")
             ' The Group written on show differs per icon. AdminPassword and About use 1. Owner,
@@ -268,7 +268,7 @@ Public Class fSecurity
 
     Private Sub CheckBoxEx2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx2.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\About")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\About")
         If CheckBoxEx2.Checked = False Then
             Key.DeleteValue("Redirect")
             Key.SetValue("Group", 1)
@@ -290,7 +290,7 @@ Public Class fSecurity
 
     Private Sub CheckBoxEx3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx3.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Owner")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Owner")
         If CheckBoxEx3.Checked = False Then
             Key.DeleteValue("Redirect")
             Key.SetValue("Group", 0)
@@ -312,7 +312,7 @@ Public Class fSecurity
 
     Private Sub CheckBoxEx4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx4.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Buttons")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Buttons")
         If CheckBoxEx4.Checked = False Then
             Key.DeleteValue("Redirect")
             Key.SetValue("Group", 0)
@@ -334,7 +334,7 @@ Public Class fSecurity
 
     Private Sub CheckBoxEx5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx5.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Menus")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Menus")
         If CheckBoxEx5.Checked = False Then
             Key.DeleteValue("Redirect")
             Key.SetValue("Group", 0)
@@ -356,7 +356,7 @@ Public Class fSecurity
 
     Private Sub CheckBoxEx6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx6.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Today")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Today")
         If CheckBoxEx6.Checked = False Then
             Key.DeleteValue("Redirect")
             Key.SetValue("Group", 0)
@@ -378,7 +378,7 @@ Public Class fSecurity
 
     Private Sub CheckBoxEx7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx7.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Password")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Password")
         If CheckBoxEx7.Checked = False Then
             Key.DeleteValue("Redirect")
             Key.SetValue("Group", 0)
@@ -404,7 +404,7 @@ Public Class fSecurity
     ''' </summary>
     Private Sub CheckBoxEx8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx8.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Connections")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Connections")
         If CheckBoxEx8.Checked = False Then
             Key.DeleteValue("Redirect")
             Key.SetValue("Group", 2)
@@ -425,7 +425,7 @@ Public Class fSecurity
 
     Private Sub CheckBoxEx9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx9.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Beam")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Beam")
         If CheckBoxEx9.Checked = False Then
             Key.DeleteValue("Redirect")
             Key.SetValue("Group", 2)
@@ -451,7 +451,7 @@ Public Class fSecurity
     ''' </summary>
     Private Sub CheckBoxEx10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx10.Click
         Dim Key As RegistryKey
-        Key = Registry.LocalMachine.CreateSubKey("ControlPanel\Network")
+        Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Network")
         If CheckBoxEx10.Checked = False Then
             Key.DeleteValue("Redirect")
             Key.SetValue("Group", 2)

@@ -88,3 +88,51 @@ Partial Public Class fSystem
         End Select
     End Sub
 End Class
+
+Partial Public Class fSystem
+
+    Private Sub SPATrad()
+        TabPage1.Text = "Colección 1"
+        CheckBoxEx17.Text = "Orientación de la Pantalla"
+        CheckBoxEx1.Text = "Letra del Sistema en Cursiva"
+        CheckBoxEx2.Text = "Letra del Sistema en Negrita"
+        CheckBoxEx3.Text = "Letra del Sistema"
+        CheckBoxEx4.Text = "Ventanas Animadas"
+        CheckBoxEx6.Text = "Baja calidad del WMP de fondo"
+        CheckBoxEx7.Text = "Animación del Menú Inicio"
+        CheckBoxEx8.Text = "Mostrar Carpeta de Red"
+        CheckBoxEx5.Text = "Desactivar ""mantener pulsado"""
+
+        TabPage2.Text = "Colección 2"
+        Label1.Text = "Fecha y Hora en la Barra Superior"
+        Label2.Text = "Nada"
+        Label3.Text = "Ambas"
+        Label4.Text = "Hora"
+        Label5.Text = "Fecha"
+        CheckBoxEx10.Text = "Cambiar Formato de Fecha Larga"
+        CheckBox1.Text = "Mostrar AM/PM en el reloj"
+        CheckBoxEx11.Text = "Apagar a los 60s al despertar"
+        CheckBoxEx12.Text = "Tamaño de Letra"
+        CheckBoxEx13.Text = "Estrechar las Barras"
+
+        TabPage3.Text = "Colección 3"
+        CheckBoxEx15.Text = "Control de Contraste e740, x50"
+        CheckBoxEx16.Text = "Activar Auriculares BlueTooth"
+        CheckBoxEx23.Text = "Usar ClearType (2K2)"
+        CheckBoxEx20.Text = "Reparar Alarmas WM2K3"
+        CheckBoxEx21.Text = "Despertar a Máxima Potencia"
+        CheckBoxEx22.Text = "iTask Transparente para h3600"
+        CheckBoxEx14.Text = "ClearType en modo Apaisado"
+        CheckBoxEx9.Text = "Aviso de Batería Baja"
+
+        TabPage4.Text = "Colección 4"
+        Label6.Text = "Mover Dlls Compartidas a:"
+        ButtonEx16.Text = "Buscar/Mover"
+        ButtonEx17.Text = "Deshacer"
+        Label7.Text = "Ubicación de Archivos DockWare"
+        CheckBoxEx24.Text = "Aviso de Batería con Tarjeta"
+        CheckBox2.Text = "Desactivar TouchPad (hx4700)"
+        CheckBox3.Text = "Editor en Álbum (HTC Magician)"
+    End Sub
+
+End Class

@@ -128,7 +128,7 @@ Public Class fVideo
     Private Sub fVideo_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' MantienePortrait acts only while tengofoco is True, so a resize while the form lacks
         ' focus does not rotate the screen.
-        mGeneral.MantienePortrait()
+        HiRes.MantienePortrait()
     End Sub
 
     Private Sub fVideo_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.LostFocus
@@ -137,7 +137,7 @@ Public Class fVideo
 
     Private Sub fVideo_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
         mGeneral.tengofoco = True
-        mGeneral.MantienePortrait()
+        HiRes.MantienePortrait()
     End Sub
 
     Private Sub ButtonEx2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonEx2.Click

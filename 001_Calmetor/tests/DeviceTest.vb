@@ -1,17 +1,48 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Each test starts from the device folder's registry as it was when the run began.
+''' Each test starts from the device as it was when the run began: its registry, its settings and
+''' the files of its folders.
 ''' </summary>
 Public MustInherit Class DeviceTest
-    Shared ReadOnly registro As String = Path.Combine(If(Environment.GetEnvironmentVariable("COREDLL_DIR"), "."), "registry.txt")
-    Shared semilla As Byte()
+    Shared ReadOnly dispositivo As String = If(Environment.GetEnvironmentVariable("COREDLL_DIR"), ".")
+    Shared ReadOnly carpetas() As String = {"\Windows", "\My Documents", "\Storage Card"}
+    Shared semilla As Dictionary(Of String, Byte())
 
     Protected Sub New()
+        Dim archivos As New Dictionary(Of String, Byte())
+        For Each nombre As String In New String() {"registry.txt", "device.ini"}
+            archivos(Path.Combine(dispositivo, nombre)) = Nothing
+        Next
+        For Each carpeta As String In carpetas
+            For Each archivo As String In Directory.GetFiles(carpeta, "*", SearchOption.AllDirectories)
+                archivos(archivo) = Nothing
+            Next
+        Next
         If semilla Is Nothing Then
-            semilla = File.ReadAllBytes(registro)
-        Else
-            File.WriteAllBytes(registro, semilla)
+            semilla = archivos.Keys.ToDictionary(Function(a) a, Function(a) File.ReadAllBytes(a))
+            Return
         End If
+        For Each archivo As String In archivos.Keys.Except(semilla.Keys)
+            File.Delete(archivo)
+        Next
+        For Each par As KeyValuePair(Of String, Byte()) In semilla
+            Directory.CreateDirectory(Path.GetDirectoryName(par.Key))
+            File.WriteAllBytes(par.Key, par.Value)
+        Next
+        Calmetor.mGeneral.RegChd = False
+    End Sub
+
+    ''' <summary>A user's click: a check box toggles, then its Click handlers run.</summary>
+    Protected Shared Sub Clic(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Poses the device as another one: a line of device.ini changed or added.</summary>
+    Protected Shared Sub Ajuste(ByVal clave As String, ByVal valor As String)
+        Dim ini As String = Path.Combine(dispositivo, "device.ini")
+        Dim lineas As List(Of String) = File.ReadAllLines(ini).Where(Function(l) Not l.StartsWith(clave & "=")).ToList()
+        lineas.Add(clave & "=" & valor)
+        File.WriteAllLines(ini, lineas)
     End Sub
 End Class

@@ -577,9 +577,57 @@ int32_t RegEnumValue(DWORD hKey, DWORD dwIndex, WCHAR *lpValueName, DWORD *lpcbV
     return r;
 }
 
+int32_t RegQueryInfoKey(DWORD hKey, WCHAR *lpClass, DWORD *lpcbClass, DWORD *lpReserved, DWORD *lpcSubKeys,
+                        DWORD *lpcbMaxSubKeyLen, DWORD *lpcbMaxClassLen, DWORD *lpcValues, DWORD *lpcbMaxValueNameLen,
+                        DWORD *lpcbMaxValueLen, DWORD *lpcbSecurityDescriptor, void *lpftLastWriteTime)
+{
+    Key *k = key_of(hKey);
+    if (!k) return ERROR_INVALID_HANDLE;
+    DWORD subkeys = 0, maxsub = 0, maxname = 0, maxvalue = 0;
+    size_t n = strlen(k->path);
+    for (int i = 0; i < nkeys; i++) {
+        const char *kp = keys[i].path;
+        if (strncasecmp(kp, k->path, n) || kp[n] != '\\' || strchr(kp + n + 1, '\\')) continue;
+        subkeys++;
+        if (strlen(kp + n + 1) > maxsub) maxsub = strlen(kp + n + 1);
+    }
+    for (int j = 0; j < k->nvals; j++) {
+        if (strlen(k->vals[j].name) > maxname) maxname = strlen(k->vals[j].name);
+        if (k->vals[j].len > maxvalue) maxvalue = k->vals[j].len;
+    }
+    if (lpcbClass) *lpcbClass = 0;
+    if (lpcSubKeys) *lpcSubKeys = subkeys;
+    if (lpcbMaxSubKeyLen) *lpcbMaxSubKeyLen = maxsub;
+    if (lpcbMaxClassLen) *lpcbMaxClassLen = 0;
+    if (lpcValues) *lpcValues = k->nvals;
+    if (lpcbMaxValueNameLen) *lpcbMaxValueNameLen = maxname;
+    if (lpcbMaxValueLen) *lpcbMaxValueLen = maxvalue;
+    if (lpcbSecurityDescriptor) *lpcbSecurityDescriptor = 0;
+    return ERROR_SUCCESS;
+}
+
 /* ---------------------------------------------------------------- the HAL and the screen */
 
 #define IOCTL_HAL_GET_DEVICEID 0x01010054
+#define IOCTL_HAL_REBOOT 0x0101003C
+
+static void set_dword(const char *path, const char *name, uint32_t d)
+{
+    load_registry();
+    int i = make_key(path);
+    put_value(&keys[i], name, REG_DWORD, (const uint8_t *)&d, 4);
+    save_registry();
+}
+
+static uint32_t get_dword(const char *path, const char *name)
+{
+    load_registry();
+    int i = find_key(path);
+    Value *v = i < 0 ? NULL : find_value(&keys[i], name);
+    uint32_t d = 0;
+    if (v && v->len == 4) memcpy(&d, v->data, 4);
+    return d;
+}
 
 static DWORD hex_bytes(const char *hex, uint8_t *out, DWORD room)
 {
@@ -594,8 +642,18 @@ static DWORD hex_bytes(const char *hex, uint8_t *out, DWORD room)
 }
 
 /* DEVICE_ID: size, preset ID offset and bytes, platform ID offset and bytes, then the two IDs. */
+/* A soft reset counts a boot, as the device does when it starts again, and ends the program
+ * (unless COREDLL_KEEP_RUNNING is set, as the tests do). */
+static BOOL soft_reset(void)
+{
+    set_dword("HKEY_LOCAL_MACHINE\\Comm", "Bootcount", get_dword("HKEY_LOCAL_MACHINE\\Comm", "Bootcount") + 1);
+    if (!getenv("COREDLL_KEEP_RUNNING")) _exit(0);
+    return 1;
+}
+
 BOOL KernelIoControl(DWORD dwIoControlCode, void *lpInBuf, DWORD nInBufSize, uint8_t *lpOutBuf, DWORD nOutBufSize, DWORD *lpBytesReturned)
 {
+    if (dwIoControlCode == IOCTL_HAL_REBOOT) return soft_reset();
     if (dwIoControlCode != IOCTL_HAL_GET_DEVICEID) return 0;
     uint8_t preset[64], platform[64];
     char *ps = setting("PresetID", ""), *pl = setting("PlatformID", "");
@@ -622,4 +680,164 @@ int32_t ReleaseDC(int32_t hwnd, int32_t hdc) { return 1; }
 int32_t GetDeviceCaps(int32_t hdc, int32_t nIndex)
 {
     return nIndex == LOGPIXELSX || nIndex == LOGPIXELSY ? (int32_t)setting_int("DPI", 96) : 0;
+}
+
+/* Display orientation: DEVMODE's dmFields at byte 72, dmDisplayOrientation at byte 188. The device
+ * keeps the angle in HKLM\System\GDI\Rotation. */
+#define DM_DISPLAYORIENTATION 0x00800000
+#define DISP_CHANGE_SUCCESSFUL 0
+#define DISP_CHANGE_BADMODE -2
+
+int32_t ChangeDisplaySettingsEx(const WCHAR *lpszDeviceName, const uint8_t *lpDevMode, void *hwnd, DWORD dwflags, void *lParam)
+{
+    static const uint32_t degrees[] = { 0, 90, 180, 0, 270 };
+    DWORD fields, orientation;
+    if (!lpDevMode) return DISP_CHANGE_SUCCESSFUL;
+    memcpy(&fields, lpDevMode + 72, 4);
+    if (!(fields & DM_DISPLAYORIENTATION)) return DISP_CHANGE_SUCCESSFUL;
+    memcpy(&orientation, lpDevMode + 188, 4);
+    if (orientation > 4 || orientation == 3) return DISP_CHANGE_BADMODE;
+    set_dword("HKEY_LOCAL_MACHINE\\System\\GDI\\Rotation", "Angle", degrees[orientation]);
+    return DISP_CHANGE_SUCCESSFUL;
+}
+
+/* The shell's window calls: a window manager on the desktop does what they did on the device. */
+int32_t GetCapture(void) { return 0; }
+
+BOOL SHFullScreen(void *hwnd, DWORD dwState) { return 1; }
+
+/* ---------------------------------------------------------------- device facts from device.ini */
+
+typedef struct { DWORD size, major, minor, build, platform; WCHAR csd[128]; } OSVERSIONINFO;
+
+BOOL GetVersionEx(OSVERSIONINFO *info)
+{
+    char *v = setting("OSVersion", "4.21.1088");
+    DWORD major = 0, minor = 0, build = 0;
+    sscanf(v, "%u.%u.%u", &major, &minor, &build);
+    free(v);
+    info->major = major;
+    info->minor = minor;
+    info->build = build;
+    info->platform = 3; /* VER_PLATFORM_WIN32_CE */
+    info->csd[0] = 0;
+    return 1;
+}
+
+static void give_string(const char *s, WCHAR *buf, DWORD cch)
+{
+    WCHAR *w = malloc((strlen(s) * 2 + 1) * sizeof(WCHAR));
+    long n = utf16_from8(s, w);
+    if (cch == 0) { free(w); return; }
+    if ((DWORD)n >= cch) n = cch - 1;
+    memcpy(buf, w, n * 2);
+    buf[n] = 0;
+    free(w);
+}
+
+#define SPI_GETPLATFORMTYPE 257
+#define SPI_GETOEMINFO 258
+
+/* uiParam is the buffer's size in bytes. */
+BOOL SystemParametersInfo(DWORD uiAction, DWORD uiParam, WCHAR *pvParam, DWORD fWinIni)
+{
+    if (uiAction != SPI_GETOEMINFO && uiAction != SPI_GETPLATFORMTYPE) return 0;
+    char *v = uiAction == SPI_GETOEMINFO ? setting("OEMInfo", "") : setting("PlatformType", "PocketPC");
+    give_string(v, pvParam, uiParam / 2);
+    free(v);
+    return 1;
+}
+
+uint16_t GetUserDefaultUILanguage(void) { return (uint16_t)setting_int("UILanguage", 0x0409); }
+
+uint16_t GetSystemDefaultUILanguage(void) { return (uint16_t)setting_int("SystemLanguage", GetUserDefaultUILanguage()); }
+
+typedef struct { DWORD length, load, totalPhys, availPhys, totalPage, availPage, totalVirtual, availVirtual; } MEMORYSTATUS;
+
+void GlobalMemoryStatus(MEMORYSTATUS *m)
+{
+    DWORD total = (DWORD)setting_int("MemoryMB", 64) * 1024 * 1024, avail = (DWORD)setting_int("FreeMemoryMB", 20) * 1024 * 1024;
+    *m = (MEMORYSTATUS){ sizeof *m, total ? 100 - (DWORD)((uint64_t)avail * 100 / total) : 0, total, avail, 0, 0, 32u << 20, 24u << 20 };
+}
+
+/* SYSTEM_POWER_STATUS_EX: AC line, battery flag, battery percent, then times and the backup battery. */
+BOOL GetSystemPowerStatusEx(uint8_t *status, BOOL fUpdate)
+{
+    long percent = setting_int("BatteryPercent", 255), ac = setting_int("ACLine", 0);
+    memset(status, 0, 20);
+    status[0] = (uint8_t)ac;
+    status[1] = percent > 66 ? 1 : percent > 33 ? 0 : percent > 5 ? 2 : 4; /* high, -, low, critical */
+    status[2] = (uint8_t)percent;
+    uint32_t unknown = 0xFFFFFFFF;
+    memcpy(status + 4, &unknown, 4);
+    memcpy(status + 8, &unknown, 4);
+    status[13] = 1;
+    status[14] = 100;
+    return 1;
+}
+
+/* Storage cards: the folders of "\" named in the setting StorageCards, separated by ';'. A search
+ * handle holds the index of the next card. WIN32_FIND_DATA's file name is at byte 40. */
+static BOOL give_card(intptr_t *next, uint8_t *find)
+{
+    char *all = setting("StorageCards", ""), *save = NULL, *name = strtok_r(all, ";", &save);
+    for (intptr_t i = 0; name && i < *next; i++) name = strtok_r(NULL, ";", &save);
+    BOOL found = name != NULL;
+    if (found) {
+        memset(find, 0, 40 + 520);
+        DWORD attributes = 0x110; /* FILE_ATTRIBUTE_DIRECTORY | FILE_ATTRIBUTE_TEMPORARY */
+        memcpy(find, &attributes, 4);
+        give_string(name, (WCHAR *)(find + 40), 260);
+        (*next)++;
+    }
+    free(all);
+    return found;
+}
+
+intptr_t *FindFirstFlashCard(uint8_t *find)
+{
+    intptr_t *search = calloc(1, sizeof *search);
+    if (give_card(search, find)) return search;
+    free(search);
+    return (intptr_t *)-1;
+}
+
+BOOL FindNextFlashCard(intptr_t *search, uint8_t *find) { return give_card(search, find); }
+
+BOOL FindClose(intptr_t *search) { free(search); return 1; }
+
+#define CSIDL_PROGRAMS 2
+#define CSIDL_PERSONAL 5
+#define CSIDL_STARTUP 7
+#define CSIDL_WINDOWS 0x24
+
+BOOL SHGetSpecialFolderPath(void *hwnd, WCHAR *lpszPath, int csidl, BOOL fCreate)
+{
+    const char *path = csidl == CSIDL_STARTUP ? "\\Windows\\StartUp" : csidl == CSIDL_PROGRAMS ? "\\Windows\\Start Menu\\Programs"
+                     : csidl == CSIDL_PERSONAL ? "\\My Documents" : csidl == CSIDL_WINDOWS ? "\\Windows" : NULL;
+    if (!path) return 0;
+    give_string(path, lpszPath, 260);
+    return 1;
+}
+
+/* A launch on the device: the program and its command line go into launches.log. */
+BOOL CreateProcess(const WCHAR *lpApplicationName, const WCHAR *lpCommandLine, void *a, void *b, BOOL inherit,
+                   DWORD flags, void *env, const WCHAR *dir, void *startup, DWORD *pi)
+{
+    char *path = device_file("launches.log"), *app = utf8_from16(lpApplicationName, -1), *cmd = utf8_from16(lpCommandLine, -1);
+    FILE *f = fopen(path, "a");
+    if (f) { fprintf(f, "%s %s\n", app, cmd); fclose(f); }
+    free(path);
+    free(app);
+    free(cmd);
+    if (pi) { pi[0] = 0x2000; pi[1] = 0x2004; pi[2] = 0x100; pi[3] = 0x104; }
+    return f != NULL;
+}
+
+/* wininet: the device is online when the setting Connected is 1. */
+BOOL InternetGetConnectedState(DWORD *lpdwFlags, DWORD dwReserved)
+{
+    BOOL online = setting_int("Connected", 0) == 1;
+    if (lpdwFlags) *lpdwFlags = online ? 0x02 : 0x20; /* INTERNET_CONNECTION_LAN : INTERNET_CONNECTION_OFFLINE */
+    return online;
 }

@@ -1,0 +1,105 @@
+''' <summary>
+''' The start menu: opens each screen the way the screens open each other, and on leaving offers
+''' the soft reset that applies the registry changes the screens made (RegChd).
+''' </summary>
+Public Class fMenu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnSystem As New Button
+    Friend WithEvents btnInternet As New Button
+    Friend WithEvents btnKeyboards As New Button
+    Friend WithEvents btnSecurity As New Button
+    Friend WithEvents btnColors As New Button
+    Friend WithEvents btnCalendar As New Button
+    Friend WithEvents btnVideo As New Button
+    Friend WithEvents btnBattery As New Button
+    Friend WithEvents btnAbout As New Button
+
+    Public Sub New()
+        MyBase.New()
+        Dim botones() As Button = {btnSystem, btnInternet, btnKeyboards, btnSecurity, btnColors, btnCalendar, btnVideo, btnBattery, btnAbout}
+        Dim textos() As String = {"System", "Internet", "Keyboards", "Security", "Today Colors", "Calendar", "Video", "Battery", "About"}
+        For i As Integer = 0 To botones.Length - 1
+            botones(i).Location = New Point(20, 8 + i * 28)
+            botones(i).Size = New Size(200, 24)
+            botones(i).Text = textos(i)
+            Me.Controls.Add(botones(i))
+        Next
+        Me.ClientSize = New Size(240, 268)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Text = "CalmeTor .NET"
+    End Sub
+
+    Private Sub fMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        HiRes.AjustaADPI(Me)
+        If SiTrad Then SPATrad()
+    End Sub
+
+    Private Sub SPATrad()
+        btnSystem.Text = "Sistema"
+        btnKeyboards.Text = "Teclados"
+        btnSecurity.Text = "Seguridad"
+        btnColors.Text = "Colores de Hoy"
+        btnCalendar.Text = "Calendario"
+        btnVideo.Text = "Vídeo"
+        btnBattery.Text = "Batería"
+        btnAbout.Text = "Acerca de"
+    End Sub
+
+    Private Sub Abrir(ByVal pantalla As Form)
+        Dim titulo As String = "CalmeTor .NET"
+        Me.Text = ""
+        pantalla.Text = titulo
+        pantalla.ShowDialog()
+        pantalla.Close()
+        Me.Text = titulo
+    End Sub
+
+    Private Sub btnSystem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSystem.Click
+        Abrir(New fSystem)
+    End Sub
+
+    Private Sub btnInternet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInternet.Click
+        Abrir(New fInternet)
+    End Sub
+
+    Private Sub btnKeyboards_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnKeyboards.Click
+        Abrir(New fKeyboards)
+    End Sub
+
+    Private Sub btnSecurity_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSecurity.Click
+        Abrir(New fSecurity)
+    End Sub
+
+    Private Sub btnColors_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnColors.Click
+        Abrir(New fColors)
+    End Sub
+
+    Private Sub btnCalendar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalendar.Click
+        Abrir(New fCalendar)
+    End Sub
+
+    Private Sub btnVideo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVideo.Click
+        Abrir(New fVideo)
+    End Sub
+
+    Private Sub btnBattery_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBattery.Click
+        Abrir(New fBattery)
+    End Sub
+
+    Private Sub btnAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAbout.Click
+        Abrir(New About)
+    End Sub
+
+    Private Sub fMenu_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If Not RegChd Then Exit Sub
+        Dim resp As DialogResult
+        If SiTrad Then
+            resp = MessageBox.Show("Algunos cambios necesitan un Soft Reset para aplicarse. ¿Desea hacer un Soft Reset ahora?", "CalmeTor .NET", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+        Else
+            resp = MessageBox.Show("Some changes need a Soft Reset to take effect. Do you want to Soft Reset now?", "CalmeTor .NET", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+        End If
+        If resp = System.Windows.Forms.DialogResult.Yes Then ResetPocketPC()
+    End Sub
+End Class
