@@ -106,12 +106,15 @@ Public Class FOpenFTWK
     End Sub
 
     Private Function GetDirectoriesSorted(ByVal sDir As String) As String()
-        Dim directories() As String = Directory.GetDirectories(sDir)
+        ' Mono joins the names with "/" ("\/Windows", "\Windows/StartUp"): back to device form.
+        Dim directories() As String = Array.ConvertAll(Directory.GetDirectories(sDir), Function(d As String) d.Replace("\/", "\").Replace("/", "\"))
         Array.Sort(directories)
         Return directories
     End Function
     Private Function GetFilesSorted(ByVal sDir As String, ByVal sFiltro As String) As String()
-        Dim directories() As String = Directory.GetFiles(sDir, sFiltro)
+        ' Likewise for files ("\Windows\/notepad.exe"), and the mask matched without case, as on the device.
+        Dim directories() As String = Array.FindAll(Directory.GetFiles(sDir), Function(f As String) LCase(f) Like LCase(sFiltro).Replace("*.*", "*"))
+        directories = Array.ConvertAll(directories, Function(f As String) f.Replace("\/", "\").Replace("/", "\"))
         Array.Sort(directories)
         Return directories
     End Function
