@@ -49,6 +49,8 @@ Public Module mGeneral
     End Function
     <DllImport("coredll.dll")> Private Function CreateProcess(ByVal pszImageName As String, ByVal pszCmdLine As String, ByVal psaProcess As IntPtr, ByVal psaThread As IntPtr, ByVal fInheritHandles As Boolean, ByVal fdwCreate As Integer, ByVal pvEnvironment As IntPtr, ByVal pszCurDir As IntPtr, ByVal psiStartInfo As IntPtr, ByVal pProcInfo() As Integer) As Boolean
     End Function
+    <DllImport("coredll.dll", EntryPoint:="DeleteFile")> Private Function DeleteFileW(ByVal lpFileName As String) As Boolean
+    End Function
     <DllImport("wininet.dll")> Private Function InternetGetConnectedState(ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
     End Function
 
@@ -157,9 +159,9 @@ Public Module mGeneral
         Return Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location).Replace("/", "\")
     End Function
 
-    ''' <summary>Deletes a file; throws when the file is held open.</summary>
+    ''' <summary>Deletes a file through the device; throws when the device holds it open.</summary>
     Public Sub DeleteFile(ByVal archivo As String)
-        File.Delete(archivo)
+        If Not DeleteFileW(archivo) Then Throw New IOException("Cannot delete " & archivo & ": it is in use.")
     End Sub
 
     ''' <summary>

@@ -50,4 +50,15 @@ Public Class GeneralTests
         Assert.Throws(Of FileNotFoundException)(Sub() Unzip(archivo, "\My Documents", "nada.exe"))
         Assert.Throws(Of DirectoryNotFoundException)(Sub() Unzip(archivo, "\Nada", "TwkCL.exe"))
     End Sub
+
+    <Fact>
+    Public Sub DeleteFile_refuses_a_file_the_device_holds()
+        File.WriteAllText("\My Documents\a.txt", "a")
+        File.WriteAllText("\My Documents\b.txt", "b")
+        Ajuste("HeldFiles", "\my documents\B.TXT")
+        DeleteFile("\My Documents\a.txt")
+        Assert.False(File.Exists("\My Documents\a.txt"))
+        Assert.Throws(Of IOException)(Sub() DeleteFile("\My Documents\b.txt"))
+        Assert.True(File.Exists("\My Documents\b.txt"))
+    End Sub
 End Class

@@ -841,3 +841,19 @@ BOOL InternetGetConnectedState(DWORD *lpdwFlags, DWORD dwReserved)
     if (lpdwFlags) *lpdwFlags = online ? 0x02 : 0x20; /* INTERNET_CONNECTION_LAN : INTERNET_CONNECTION_OFFLINE */
     return online;
 }
+
+/* Files: the device's "\" is the sandbox's "/". A file the device's system holds open (the
+ * setting HeldFiles, device paths separated by ';') cannot be deleted. */
+BOOL DeleteFile(const WCHAR *lpFileName)
+{
+    char *path = utf8_from16(lpFileName, -1), *held = setting("HeldFiles", ""), *save = NULL;
+    BOOL in_use = 0;
+    for (char *h = strtok_r(held, ";", &save); h; h = strtok_r(NULL, ";", &save))
+        if (same(h, path)) in_use = 1;
+    for (char *p = path; *p; p++)
+        if (*p == '\\') *p = '/';
+    BOOL done = !in_use && unlink(path) == 0;
+    free(path);
+    free(held);
+    return done;
+}
