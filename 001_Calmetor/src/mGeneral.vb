@@ -29,10 +29,6 @@ Public Module mGeneral
     Private Const SPI_GETOEMINFO As Integer = 258
     Private Const CSIDL_STARTUP As Integer = 7
 
-    <DllImport("coredll.dll")> Public Function GetCapture() As IntPtr
-    End Function
-    <DllImport("aygshell.dll")> Public Function SHFullScreen(ByVal hwndRequester As IntPtr, ByVal dwState As Integer) As Boolean
-    End Function
     <DllImport("coredll.dll")> Private Function KernelIoControl(ByVal dwIoControlCode As Integer, ByVal lpInBuf As IntPtr, ByVal nInBufSize As Integer, ByVal lpOutBuf As IntPtr, ByVal nOutBufSize As Integer, ByRef lpBytesReturned As Integer) As Boolean
     End Function
     <DllImport("coredll.dll")> Private Function GetVersionEx(ByVal lpVersionInformation() As Byte) As Boolean
@@ -218,6 +214,28 @@ Public Module mGeneral
     Public Sub ResetPocketPC()
         KernelIoControl(IOCTL_HAL_REBOOT, IntPtr.Zero, 0, IntPtr.Zero, 0, 0)
     End Sub
+
+    ''' <summary>The window that holds the mouse capture: the program's form that took it.</summary>
+    Public Function GetCapture() As IntPtr
+        For Each f As Form In Application.OpenForms
+            If f.Capture Then Return f.Handle
+        Next
+        Return IntPtr.Zero
+    End Function
+
+    ''' <summary>
+    ''' The shell's full-screen call. On the Pocket PC a screen fills the display, its toolbar in the
+    ''' menu bar at the bottom; here it does so on the desktop's screen.
+    ''' </summary>
+    Public Function SHFullScreen(ByVal hwndRequester As IntPtr, ByVal dwState As Integer) As Boolean
+        Dim pantalla As Form = TryCast(Control.FromHandle(hwndRequester), Form)
+        If pantalla Is Nothing Then Return False
+        For Each barra As ToolBar In pantalla.Controls.OfType(Of ToolBar)()
+            barra.Dock = DockStyle.Bottom
+        Next
+        pantalla.Bounds = Screen.PrimaryScreen.WorkingArea
+        Return True
+    End Function
 
     ''' <summary>One of the program's icons, embedded as Calmetor.&lt;name&gt;.ico.</summary>
     Public Function GetIcon(ByVal name As String) As Icon

@@ -701,11 +701,6 @@ int32_t ChangeDisplaySettingsEx(const WCHAR *lpszDeviceName, const uint8_t *lpDe
     return DISP_CHANGE_SUCCESSFUL;
 }
 
-/* The shell's window calls: a window manager on the desktop does what they did on the device. */
-int32_t GetCapture(void) { return 0; }
-
-BOOL SHFullScreen(void *hwnd, DWORD dwState) { return 1; }
-
 /* ---------------------------------------------------------------- device facts from device.ini */
 
 typedef struct { DWORD size, major, minor, build, platform; WCHAR csd[128]; } OSVERSIONINFO;
