@@ -84,7 +84,7 @@ Partial Public Class fSystem
 			MessageBox.Show(MsgIng, "Help", MessageBoxButtons.OK, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
         End If
 	End Sub
-	Private Sub ButtonEx6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ButtonEx6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEx6.Click
 		If SiTrad Then
 			Dim MsgIng As String = "Activa un aviso para indicarle que está usando una tarjeta y que su batería puede durar menos."
 			MessageBox.Show(MsgIng, "Ayuda", MessageBoxButtons.OK, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
@@ -208,6 +208,87 @@ Partial Public Class fSystem
                 indmov = True
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Scan/Move: the dlls of filestomove found in \Windows go to a folder System on the card
+    ''' chosen in ComboBox2, and that folder joins the saved system path (SysPath) in
+    ''' Loader\SystemPath, which applies after a soft reset.
+    ''' </summary>
+    Private Sub ButtonEx16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEx16.Click
+        Dim RegKey As OpenNETCF.Win32.RegistryKey
+        Dim Carpeta As String
+        Dim SysPath() As String
+        Dim i As Integer
+        ' "Windows" is where the dlls already are, so there is nothing to move.
+        If ComboBox2.Text = "Windows" Then Exit Sub
+
+        Cursor.Current = Cursors.WaitCursor
+        Carpeta = "\" & ComboBox2.Text & "\System"
+        IO.Directory.CreateDirectory(Carpeta)
+        qtymovida = 0
+        movido = False
+        For i = 0 To filestomove.Length - 1
+            movefiles("\Windows\" & filestomove(i), Carpeta & "\" & filestomove(i))
+        Next
+
+        RegKey = OpenNETCF.Win32.Registry.CurrentUser.CreateSubKey("Software\PC Counselor CalmeTor .NET")
+        SysPath = RegKey.GetValue("SysPath")
+        RegKey.SetValue("SPLocation", ComboBox2.Text)
+        ReDim Preserve SysPath(SysPath.Length)
+        SysPath(SysPath.Length - 1) = Carpeta & "\"
+        RegKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("Loader")
+        RegKey.SetValue("SystemPath", SysPath)
+        RegKey.Close()
+        Cursor.Current = Cursors.Default
+
+        If movido Then
+            If SiTrad Then
+                MsgBox("Se han movido " & qtymovida & " bytes hacia " & Carpeta & ". Los cambios se aplicarán después de un Soft Reset.")
+            Else
+                MsgBox(qtymovida & " bytes have been moved to " & Carpeta & ". The changes will take effect after a Soft Reset.")
+            End If
+        Else
+            If SiTrad Then
+                MsgBox("No se encontraron DLLs para mover en Windows.")
+            Else
+                MsgBox("No dlls to move were found in Windows.")
+            End If
+        End If
+        RegChd = True
+    End Sub
+
+    ''' <summary>
+    ''' Undo: the dlls go back from the System folder of the card in SPLocation to \Windows, and
+    ''' Loader\SystemPath gets the saved SysPath again.
+    ''' </summary>
+    Private Sub ButtonEx17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEx17.Click
+        Dim RegKey As OpenNETCF.Win32.RegistryKey
+        Dim Carpeta As String
+        Dim SysPath() As String
+        Dim i As Integer
+
+        Cursor.Current = Cursors.WaitCursor
+        RegKey = OpenNETCF.Win32.Registry.CurrentUser.CreateSubKey("Software\PC Counselor CalmeTor .NET")
+        Carpeta = "\" & Trim(RegKey.GetValue("SPLocation")) & "\System"
+        For i = 0 To filestomove.Length - 1
+            movefiles(Carpeta & "\" & filestomove(i), "\Windows\" & filestomove(i))
+        Next
+
+        SysPath = RegKey.GetValue("SysPath")
+        RegKey.SetValue("SPLocation", "Windows")
+        RegKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("Loader")
+        RegKey.SetValue("SystemPath", SysPath)
+        RegKey.Close()
+        ComboBox2.Text = "Windows"
+        Cursor.Current = Cursors.Default
+
+        If SiTrad Then
+            MsgBox("Las DLLs han regresado a Windows. Los cambios se aplicarán después de un Soft Reset.")
+        Else
+            MsgBox("The dlls are back in Windows. The changes will take effect after a Soft Reset.")
+        End If
+        RegChd = True
     End Sub
 
     Private Sub ButtonEx18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEx18.Click

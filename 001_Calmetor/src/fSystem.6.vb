@@ -355,7 +355,7 @@ Partial Public Class fSystem
 
     End Sub
 
-    Private Sub CheckBoxEx24_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckBoxEx24_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx24.Click
         If CheckBoxEx24.Checked = True Then
             ' Checking writes NoBatteryCheck 0, so the checked state and the stored value are
             ' inverted.
@@ -550,6 +550,44 @@ Partial Public Class fSystem
             Regnls.DeleteValue("Default")
         End If
         Regnls.Close()
+        RegChd = True
+    End Sub
+#End Region
+#Region " AM/PM in the clock"
+    Private Sub CheckBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.Click
+        Dim Regnls As RegistryKey
+        Regnls = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("nls\overrides")
+        If CheckBox1.Checked Then
+            Regnls.SetValue("S1159", "AM")
+            Regnls.SetValue("S2359", "PM")
+        Else
+            ' Unchecking removes both designators, as CheckStatus only asks whether S1159 exists.
+            Regnls.DeleteValue("S1159")
+            Regnls.DeleteValue("S2359")
+        End If
+        Regnls.Close()
+        RegChd = True
+    End Sub
+#End Region
+#Region " Disable TouchPad hx4700"
+    Private Sub CheckBox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.Click
+        If CheckBox2.Checked = True Then
+            ' 6 turns the touch pad off; 1 is its normal mode.
+            Registry.SetInt(Registry.RootKey.LocalMachine, "Drivers\BuiltIn\NavPoint", "OperationMode", 6)
+        Else
+            Registry.SetInt(Registry.RootKey.LocalMachine, "Drivers\BuiltIn\NavPoint", "OperationMode", 1)
+        End If
+        RegChd = True
+    End Sub
+#End Region
+#Region " Editor in Album HTC Magician"
+    Private Sub CheckBox3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox3.Click
+        If CheckBox3.Checked = True Then
+            ' Inverted: Disable 0 lets the editor in.
+            Registry.SetInt(Registry.RootKey.LocalMachine, "SOFTWARE\HTC\Album\DisableEditor", "Disable", 0)
+        Else
+            Registry.SetInt(Registry.RootKey.LocalMachine, "SOFTWARE\HTC\Album\DisableEditor", "Disable", 1)
+        End If
         RegChd = True
     End Sub
 #End Region
