@@ -448,6 +448,7 @@ Partial Public Class fKeyboards
                 Else
                     MsgBox("To disable the keyboard skin a soft reset is needed!", MsgBoxStyle.Critical)
                 End If
+                If Not CheckBoxEx11.Checked Then Exit Sub
             End Try
         End If
         Cursor.Current = Cursors.WaitCursor
@@ -933,6 +934,7 @@ Partial Public Class fKeyboards
                     Else
                         MsgBox("To disable the keyboard skin a soft reset is needed!", MsgBoxStyle.Critical)
                     End If
+                    Exit Sub
                 End Try
             End If
             ' The skin file is renamed to _temp.bak instead of being deleted. That backup is
