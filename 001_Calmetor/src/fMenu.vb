@@ -34,6 +34,7 @@ Public Class fMenu
     Private Sub fMenu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         HiRes.AjustaADPI(Me)
         If SiTrad Then SPATrad()
+        SHFullScreen(Me.Handle, SHFS_HIDESTARTICON)
     End Sub
 
     Private Sub SPATrad()

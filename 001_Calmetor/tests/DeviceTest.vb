@@ -2,7 +2,7 @@
 
 ''' <summary>
 ''' Each test starts from the device as it was when the run began: its registry, its settings and
-''' the files of its folders.
+''' the files of its folders, with the program's shared state as it starts.
 ''' </summary>
 Public MustInherit Class DeviceTest
     Shared ReadOnly dispositivo As String = If(Environment.GetEnvironmentVariable("COREDLL_DIR"), ".")
@@ -31,6 +31,9 @@ Public MustInherit Class DeviceTest
             File.WriteAllBytes(par.Key, par.Value)
         Next
         Calmetor.mGeneral.RegChd = False
+        Calmetor.mGeneral.vTodo = False
+        Calmetor.mGeneral._filepath = ""
+        Calmetor.mGeneral._filename = ""
     End Sub
 
     ''' <summary>A user's click: a check box toggles, then its Click handlers run.</summary>

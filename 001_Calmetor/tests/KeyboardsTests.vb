@@ -149,14 +149,8 @@ Public Class KeyboardsTests
             Clic(f.CheckBoxEx11)
             File.WriteAllText("\Windows\_temp.bak", "")
             Dim n As Integer = Arranques()
-            ' Linux lets an open file go, so a \Windows that refuses deletions stands for the held file.
-            Dim windows As New DirectoryInfo("\Windows")
-            windows.Attributes = FileAttributes.Directory Or FileAttributes.ReadOnly
-            Try
-                Clic(f.CheckBoxEx11)
-            Finally
-                windows.Attributes = FileAttributes.Directory
-            End Try
+            Ajuste("HeldFiles", "\Windows\_temp.bak")
+            Clic(f.CheckBoxEx11)
             f.Close()
             Assert.Equal("To disable the keyboard skin a soft reset is needed!", d.Mensajes.Last())
             Assert.True(File.Exists("\Windows\msim.96.dll.0409.mui"))
