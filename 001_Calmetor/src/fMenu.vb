@@ -5,24 +5,28 @@
 Public Class fMenu
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents btnSystem As New Button
-    Friend WithEvents btnInternet As New Button
-    Friend WithEvents btnKeyboards As New Button
-    Friend WithEvents btnSecurity As New Button
-    Friend WithEvents btnColors As New Button
-    Friend WithEvents btnCalendar As New Button
-    Friend WithEvents btnVideo As New Button
-    Friend WithEvents btnBattery As New Button
-    Friend WithEvents btnAbout As New Button
+    Friend btnSystem As New Button
+    Friend btnInternet As New Button
+    Friend btnKeyboards As New Button
+    Friend btnSecurity As New Button
+    Friend btnColors As New Button
+    Friend btnCalendar As New Button
+    Friend btnVideo As New Button
+    Friend btnBattery As New Button
+    Friend btnAbout As New Button
 
     Public Sub New()
         MyBase.New()
         Dim botones() As Button = {btnSystem, btnInternet, btnKeyboards, btnSecurity, btnColors, btnCalendar, btnVideo, btnBattery, btnAbout}
         Dim textos() As String = {"System", "Internet", "Keyboards", "Security", "Today Colors", "Calendar", "Video", "Battery", "About"}
+        Dim pantallas() As Func(Of Form) = {Function() New fSystem, Function() New fInternet, Function() New fKeyboards, Function() New fSecurity, _
+                                            Function() New fColors, Function() New fCalendar, Function() New fVideo, Function() New fBattery, Function() New About}
         For i As Integer = 0 To botones.Length - 1
             botones(i).Location = New Point(20, 8 + i * 28)
             botones(i).Size = New Size(200, 24)
             botones(i).Text = textos(i)
+            botones(i).Tag = pantallas(i)
+            AddHandler botones(i).Click, AddressOf Boton_Click
             Me.Controls.Add(botones(i))
         Next
         Me.ClientSize = New Size(240, 268)
@@ -48,6 +52,11 @@ Public Class fMenu
         btnAbout.Text = "Acerca de"
     End Sub
 
+    ''' <summary>Each button opens its screen.</summary>
+    Private Sub Boton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Abrir(CType(CType(sender, Button).Tag, Func(Of Form))())
+    End Sub
+
     Private Sub Abrir(ByVal pantalla As Form)
         Dim titulo As String = "CalmeTor .NET"
         Me.Text = ""
@@ -55,42 +64,6 @@ Public Class fMenu
         pantalla.ShowDialog()
         pantalla.Close()
         Me.Text = titulo
-    End Sub
-
-    Private Sub btnSystem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSystem.Click
-        Abrir(New fSystem)
-    End Sub
-
-    Private Sub btnInternet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInternet.Click
-        Abrir(New fInternet)
-    End Sub
-
-    Private Sub btnKeyboards_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnKeyboards.Click
-        Abrir(New fKeyboards)
-    End Sub
-
-    Private Sub btnSecurity_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSecurity.Click
-        Abrir(New fSecurity)
-    End Sub
-
-    Private Sub btnColors_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnColors.Click
-        Abrir(New fColors)
-    End Sub
-
-    Private Sub btnCalendar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalendar.Click
-        Abrir(New fCalendar)
-    End Sub
-
-    Private Sub btnVideo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVideo.Click
-        Abrir(New fVideo)
-    End Sub
-
-    Private Sub btnBattery_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBattery.Click
-        Abrir(New fBattery)
-    End Sub
-
-    Private Sub btnAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAbout.Click
-        Abrir(New About)
     End Sub
 
     Private Sub fMenu_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
