@@ -5,7 +5,7 @@ Imports System.Runtime.InteropServices
 
 ''' <summary>
 ''' The start of CalmeTor and the globals and helpers every screen calls. Device facts come from
-''' coredll (and the shell, aygshell), as on the Pocket PC.
+''' coredll, as on the Pocket PC; the shell's full-screen call is answered here, on the program's forms.
 ''' </summary>
 Public Module mGeneral
 
