@@ -3,10 +3,6 @@ Public Class AboutTests
 
     Shared ReadOnly Lanzados As String = Path.Combine(Environment.GetEnvironmentVariable("COREDLL_DIR"), "launches.log")
 
-    Private Shared Sub Boton(ByVal barra As ToolBar, ByVal indice As Integer)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(barra, New Object() {New ToolBarButtonClickEventArgs(barra.Buttons(indice))})
-    End Sub
-
     <Fact>
     Public Sub About_shows_the_version_and_its_picture_opens_the_page_when_connected()
         File.Delete(Lanzados)

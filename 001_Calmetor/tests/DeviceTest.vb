@@ -41,6 +41,11 @@ Public MustInherit Class DeviceTest
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>A tap on a toolbar's button.</summary>
+    Protected Shared Sub Boton(ByVal barra As ToolBar, ByVal indice As Integer)
+        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(barra, New Object() {New ToolBarButtonClickEventArgs(barra.Buttons(indice))})
+    End Sub
+
     ''' <summary>Poses the device as another one: a line of device.ini changed or added.</summary>
     Protected Shared Sub Ajuste(ByVal clave As String, ByVal valor As String)
         Dim ini As String = Path.Combine(dispositivo, "device.ini")

@@ -126,13 +126,11 @@ Public Class VGATests
 
     <Fact>
     Public Sub A_QVGA_device_gets_the_VGA_refusal_from_both_toolbars()
-        Dim boton As Reflection.MethodInfo = GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Using d As New Dialogos
             Dim s As New fSystem, v As New fVideo
             For Each f As Form In New Form() {s, v}
                 f.Show()
-                Dim barra As ToolBar = f.Controls.OfType(Of ToolBar)().Single()
-                boton.Invoke(barra, New Object() {New ToolBarButtonClickEventArgs(barra.Buttons(2))})
+                Boton(f.Controls.OfType(Of ToolBar)().Single(), 2)
                 f.Close()
             Next
             Assert.Equal(New String() {"Sorry, you need a VGA device to use this option.", "Sorry, you need a VGA device to use this option."}, d.Mensajes)

@@ -6,10 +6,6 @@ Public Class VideoTests
     Const Glifos As String = "SYSTEM\GDI\GLYPHCACHE"
     Const Ati As String = "System\GDI\Drivers\ATI"
 
-    Private Shared Sub Boton(ByVal barra As ToolBar, ByVal indice As Integer)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(barra, New Object() {New ToolBarButtonClickEventArgs(barra.Buttons(indice))})
-    End Sub
-
     <Fact>
     Public Sub Speed_up_display_ticked_stays_ticked()
         Dim f As New fVideo
