@@ -163,7 +163,11 @@ static int make_key(const char *path)
     int i = find_key(path);
     if (i >= 0) return i;
     const char *slash = strrchr(path, '\\');
-    if (slash) make_key(dupn(path, slash - path));
+    if (slash) {
+        char *parent = dupn(path, slash - path);
+        make_key(parent);
+        free(parent);
+    }
     keys = realloc(keys, (nkeys + 1) * sizeof *keys);
     keys[nkeys] = (Key){ sdup(path), NULL, 0 };
     return nkeys++;
@@ -524,6 +528,14 @@ int32_t RegDeleteKey(DWORD hKey, const WCHAR *lpSubKey)
     return removed ? ERROR_SUCCESS : ERROR_FILE_NOT_FOUND;
 }
 
+/* The name of a key directly below the parent path, or NULL when the key is not such a child. */
+static const char *child_name(const char *path, const char *parent)
+{
+    size_t n = strlen(parent);
+    if (strncasecmp(path, parent, n) || path[n] != '\\' || strchr(path + n + 1, '\\')) return NULL;
+    return path + n + 1;
+}
+
 /* Copies a name into a caller's buffer of *cch characters; *cch gets the length without the null. */
 static int32_t give_name(const char *name, WCHAR *buf, DWORD *cch)
 {
@@ -543,14 +555,13 @@ int32_t RegEnumKeyEx(DWORD hKey, DWORD dwIndex, WCHAR *lpName, DWORD *lpcbName, 
     char *p = resolve(hKey, NULL);
     if (!p) return ERROR_INVALID_HANDLE;
     load_registry();
-    size_t n = strlen(p);
     DWORD index = 0;
     int32_t r = ERROR_NO_MORE_ITEMS;
     for (int i = 0; i < nkeys; i++) {
-        const char *kp = keys[i].path;
-        if (strncasecmp(kp, p, n) || kp[n] != '\\' || strchr(kp + n + 1, '\\')) continue;
+        const char *name = child_name(keys[i].path, p);
+        if (!name) continue;
         if (index++ == dwIndex) {
-            r = give_name(kp + n + 1, lpName, lpcbName);
+            r = give_name(name, lpName, lpcbName);
             if (lpcbClass) *lpcbClass = 0;
             break;
         }
@@ -584,12 +595,11 @@ int32_t RegQueryInfoKey(DWORD hKey, WCHAR *lpClass, DWORD *lpcbClass, DWORD *lpR
     Key *k = key_of(hKey);
     if (!k) return ERROR_INVALID_HANDLE;
     DWORD subkeys = 0, maxsub = 0, maxname = 0, maxvalue = 0;
-    size_t n = strlen(k->path);
     for (int i = 0; i < nkeys; i++) {
-        const char *kp = keys[i].path;
-        if (strncasecmp(kp, k->path, n) || kp[n] != '\\' || strchr(kp + n + 1, '\\')) continue;
+        const char *name = child_name(keys[i].path, k->path);
+        if (!name) continue;
         subkeys++;
-        if (strlen(kp + n + 1) > maxsub) maxsub = strlen(kp + n + 1);
+        if (strlen(name) > maxsub) maxsub = strlen(name);
     }
     for (int j = 0; j < k->nvals; j++) {
         if (strlen(k->vals[j].name) > maxname) maxname = strlen(k->vals[j].name);
