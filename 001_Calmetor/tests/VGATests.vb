@@ -22,6 +22,8 @@ Public Class VGATests
         Dim f As New FOpenFTWK
         f.Show()
         Dim raiz As TreeNode = f.trvDirectorio.Nodes(0)
+        Assert.Equal(New String() {"My Documents", "Program Files", "Storage Card", "Windows"},
+                     raiz.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).OrderBy(Function(t) t).ToArray())
         Assert.Equal("\Program Files\CalmeTor .NET", Hijo(Hijo(raiz, "Program Files"), "CalmeTor .NET").Tag)
         Assert.Equal("\Storage Card", Hijo(raiz, "Storage Card").Tag)
         Assert.Equal("\Windows\StartUp", Hijo(Hijo(raiz, "Windows"), "StartUp").Tag)

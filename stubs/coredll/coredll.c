@@ -5,7 +5,11 @@
  * and written after every change. Facts that no registry holds come from device.ini. Both files
  * sit in the folder named by COREDLL_DIR. Strings cross as UTF-16, as on the device.
  */
+#define _GNU_SOURCE
 #include <ctype.h>
+#include <dirent.h>
+#include <dlfcn.h>
+#include <fcntl.h>
 #include <stdint.h>
 #include <stdio.h>
 #include <stdlib.h>
@@ -861,4 +865,22 @@ BOOL DeleteFile(const WCHAR *lpFileName)
     free(path);
     free(held);
     return done;
+}
+
+/* The device's "\" lists only the device's folders. The sandbox preloads this library into Mono
+ * and keeps its runtime in folders of mode 0111 at "/"; a reading of "/" skips those, while the
+ * runtime still reaches them by path. */
+int readdir_r(DIR *dir, struct dirent *entry, struct dirent **result)
+{
+    static int (*next)(DIR *, struct dirent *, struct dirent **);
+    if (!next) next = (int (*)(DIR *, struct dirent *, struct dirent **))dlsym(RTLD_NEXT, "readdir_r");
+    struct stat here, root, st;
+    int rc = next(dir, entry, result);
+    if (rc != 0 || fstat(dirfd(dir), &here) != 0 || stat("/", &root) != 0
+        || here.st_dev != root.st_dev || here.st_ino != root.st_ino)
+        return rc;
+    while (rc == 0 && *result && fstatat(dirfd(dir), (*result)->d_name, &st, AT_SYMLINK_NOFOLLOW) == 0
+           && S_ISDIR(st.st_mode) && (st.st_mode & 07777) == 0111)
+        rc = next(dir, entry, result);
+    return rc;
 }
