@@ -41,6 +41,14 @@ Public MustInherit Class DeviceTest
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>The user leaves the screen and opens it again.</summary>
+    Protected Shared Function Reabre(Of T As {Form, New})(ByVal f As T) As T
+        f.Close()
+        Dim otra As New T
+        otra.Show()
+        Return otra
+    End Function
+
     ''' <summary>A tap on a toolbar's button.</summary>
     Protected Shared Sub Boton(ByVal barra As ToolBar, ByVal indice As Integer)
         GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(barra, New Object() {New ToolBarButtonClickEventArgs(barra.Buttons(indice))})

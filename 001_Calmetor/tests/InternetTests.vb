@@ -7,14 +7,6 @@ Public Class InternetTests
     Const NF As String = "Software\access.co.jp\NetFront3\"
     Const TS As String = "Software\Microsoft\Terminal Server Client\Default"
 
-    ''' <summary>The user leaves the screen and opens it again.</summary>
-    Private Shared Function Reabre(ByVal f As fInternet) As fInternet
-        f.Close()
-        f = New fInternet
-        f.Show()
-        Return f
-    End Function
-
     Private Shared Function Caja(ByVal f As fInternet, ByVal nombre As String) As CheckBox
         Return CType(GetType(fInternet).GetProperty(nombre, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), CheckBox)
     End Function

@@ -11,11 +11,6 @@ Public Class SystemTests
         Return f
     End Function
 
-    Private Shared Function Reabre(ByVal f As fSystem) As fSystem
-        f.Close()
-        Return Abre()
-    End Function
-
     <Fact>
     Public Sub Italic_font_is_written_kept_and_reverted()
         Dim f As fSystem = Abre()
