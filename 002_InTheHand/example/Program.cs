@@ -19,8 +19,8 @@ static class Program
         }
 
         Device device = new Device();
-        Console.WriteLine("Device name: " + device.Name.TrimEnd('\0'));
-        Console.WriteLine("Description: " + device.Description.TrimEnd('\0'));
+        Console.WriteLine("Device name: " + device.Name);
+        Console.WriteLine("Description: " + device.Description);
         Console.WriteLine("Device ID:   " + device.ID);
 
         Owner owner = new Owner();

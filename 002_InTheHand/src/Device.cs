@@ -23,9 +23,8 @@ namespace InTheHand
                 Registry.RegOpenKeyEx(Registry.HKEY_LOCAL_MACHINE,"\\Ident",0,0,ref phkResult);    
 		        Registry.RegQueryValueEx(phkResult,"Name",0,ref lpType,lpData,ref lpcbData);
 		        Registry.RegCloseKey(phkResult);         
-                // The string keeps the whole buffer, so trailing '\0' characters past the name
-                // stay in it.
-                return (new string(lpData));                
+                // The buffer's trailing '\0' characters past the name are trimmed.
+                return (new string(lpData)).TrimEnd('\0');                
             }
         }
         public string Description 
@@ -40,7 +39,7 @@ namespace InTheHand
 		        Registry.RegOpenKeyEx(Registry.HKEY_LOCAL_MACHINE,"\\Ident",0,0,ref phkResult);    
 		        Registry.RegQueryValueEx(phkResult,"Desc",0,ref lpType,lpData,ref lpcbData);
 		        Registry.RegCloseKey(phkResult);         
-                return (new string(lpData));
+                return (new string(lpData)).TrimEnd('\0');
             }
         }
         

@@ -25,8 +25,7 @@ namespace InTheHand
         private char[] notes;
 
         /// <summary>
-        /// Sizes are in bytes, two per char; RegQueryValueEx overwrites them with the byte count
-        /// actually read.
+        /// Sizes are in bytes, two per char: the whole buffers, which Save writes back.
         /// </summary>
         private int OwnerLength = 768;
         private int NotesLength = 512;
@@ -39,8 +38,10 @@ namespace InTheHand
             uint phkResult = 0;  
             int lpType = Registry.REG_BINARY;
             Registry.RegOpenKeyEx(Registry.HKEY_CURRENT_USER,"\\ControlPanel\\Owner",0,0,ref phkResult);    
-            Registry.RegQueryValueEx(phkResult,"Owner",0,ref lpType,data,ref OwnerLength);
-            Registry.RegQueryValueEx(phkResult,"Notes",0,ref lpType,notes,ref NotesLength);
+            // The calls get copies of the sizes, since they overwrite them with the byte count read.
+            int ownerRead = OwnerLength, notesRead = NotesLength;
+            Registry.RegQueryValueEx(phkResult,"Owner",0,ref lpType,data,ref ownerRead);
+            Registry.RegQueryValueEx(phkResult,"Notes",0,ref lpType,notes,ref notesRead);
             Registry.RegCloseKey(phkResult);         
         }
         public string Name 
@@ -167,8 +168,7 @@ namespace InTheHand
         {
             uint phkResult = 0;  
             Registry.RegOpenKeyEx(Registry.HKEY_CURRENT_USER,"\\ControlPanel\\Owner",0,0,ref phkResult);    
-            // Writes the length last read, so the record is written back at the size it was read
-            // with.
+            // Writes the whole record and notes buffers, whatever size they were read at.
             Registry.RegSetValueEx(phkResult,"Owner",0,Registry.REG_BINARY,data,OwnerLength);
             Registry.RegSetValueEx(phkResult,"Notes",0,Registry.REG_BINARY,notes,NotesLength);
             Registry.RegCloseKey(phkResult);         

@@ -11,7 +11,7 @@ namespace InTheHand.Tests
     /// </summary>
     public abstract class DeviceTest
     {
-        static readonly string registry = Path.Combine(Environment.GetEnvironmentVariable("COREDLL_DIR") ?? ".", "registry.txt");
+        protected static readonly string registry = Path.Combine(Environment.GetEnvironmentVariable("COREDLL_DIR") ?? ".", "registry.txt");
         static byte[] seed;
 
         protected DeviceTest()

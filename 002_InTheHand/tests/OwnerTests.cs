@@ -1,4 +1,6 @@
 using System;
+using System.IO;
+using System.Text.RegularExpressions;
 using Xunit;
 
 namespace InTheHand.Tests
@@ -65,6 +67,18 @@ namespace InTheHand.Tests
             Assert.Equal(new string('t', 24), again.Telephone);
             Assert.Equal(new string('e', 100), again.Email);
             Assert.Equal(new string('x', 256), again.Notes);
+        }
+
+        [Fact]
+        public void A_note_stored_short_is_saved_in_full_when_it_grows()
+        {
+            File.WriteAllText(registry, Regex.Replace(File.ReadAllText(registry), "\"Notes\"=hex:[0-9a-f,]*", "\"Notes\"=hex:48,00,69,00,00,00"));
+            Owner owner = new Owner();
+            Assert.Equal("Hi", owner.Notes);
+            owner.Notes = "A longer note than before";
+            owner.Save();
+
+            Assert.Equal("A longer note than before", new Owner().Notes);
         }
     }
 }
