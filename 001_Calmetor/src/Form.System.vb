@@ -207,6 +207,7 @@ Partial Public Class fSystem
         End If
 
         'Abrir la clave para borrar el valor UIScale
+        RegKey.Close()
         RegKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\gwe")
         Data = DirectCast(RegKey.GetValue("cxVScr"), UInteger)
         If Data.ToString.TrimEnd = "13" Then
@@ -228,6 +229,7 @@ Partial Public Class fSystem
 
         'Tipo de letra...
 
+        RegKey.Close()
         RegKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\GDI\SYSFNT")
         strValue = CStr(RegKey.GetValue("Nm"))
         ' Any name containing "Tahoma", in any case and ignoring trailing blanks, counts as the
@@ -371,10 +373,12 @@ Partial Public Class fSystem
 
         DebugWinCE = True
         '---------------------
+        RegKey.Close()
         RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\Thumbs Up!\iTask", True)
         Try
 
             lValueCount = RegKey.ValueCount()
+            RegKey.Close()
             If lValueCount > 0 Then
                 DebugWinCE = True
             Else
@@ -446,6 +450,7 @@ Partial Public Class fSystem
                 If InStr(1, strOEM, "e31", CompareMethod.Text) <> 0 Then 'Pocket e3100-e3130  Modelo
                     RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("Drivers\Display\mq120", True)
                     Data = DirectCast(RegKey.GetValue("Rotate"), UInteger)
+                    RegKey.Close()
                     If Val(Data.ToString) = 0 Then
                         CheckBoxEx17.Checked = False
                     Else
@@ -456,6 +461,7 @@ Partial Public Class fSystem
                 If (InStr(1, strOEM, "h50", CompareMethod.Text) <> 0) Or (InStr(1, strOEM, "h55", CompareMethod.Text) <> 0) Then 'Cell Xscape SDA Modelo
                     RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("Drivers\Display\MQ1100", True)
                     Data = DirectCast(RegKey.GetValue("Rotate"), UInteger)
+                    RegKey.Close()
                     If Val(Data.ToString) = 0 Then
                         CheckBoxEx17.Checked = False
                     Else
@@ -520,6 +526,7 @@ Partial Public Class fSystem
             End Try
 
             If InStr(TmpVar, "\") = 0 Then
+                RegKey.Close()
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("Loader")
                 ObtenerSistemas = RegKey.GetValue("SystemPath") 'Obtener la Ruta Predeterminada del Sistema.
                 Try
@@ -534,11 +541,13 @@ Partial Public Class fSystem
                     RegKey.SetValue("SystemPath", SysPDef)
                     ObtenerSistemas = RegKey.GetValue("SystemPath") 'Obtener la Ruta Predeterminada del Sistema.
                 End If
+                RegKey.Close()
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.CreateSubKey("Software\PC Counselor CalmeTor .NET")
                 RegKey.SetValue("SysPath", ObtenerSistemas)
                 RegKey.SetValue("SPLocation", "Windows")
             End If
 
+            RegKey.Close()
             RegKey = OpenNETCF.Win32.Registry.CurrentUser.CreateSubKey("Software\PC Counselor CalmeTor .NET")
             ' ComboBox2 shows whatever SPLocation holds, including the "Windows" just written
             ' above.
@@ -630,6 +639,7 @@ Partial Public Class fSystem
             RegKey.SetValue("TBOpt", TrackBar1.Value)
             RegChd = True
         End If
+        RegKey.Close()
 
     End Sub
 

@@ -66,7 +66,7 @@ Public Class HiRes
 
             If objeto.GetType Is GetType(PictureBox) Then
                 nom = TomaNombreControl(formulario, objeto)
-                If Not (nom.Substring(Len(nom) - 3) = "_hi") Then
+                If nom IsNot Nothing AndAlso Not (nom.Substring(Len(nom) - 3) = "_hi") Then
 
                     If obj3 IsNot Nothing Then
                     End If
@@ -148,7 +148,7 @@ Public Class HiRes
     ''' A direct child of the form counts when its bottom reaches 268, for example Top 250 plus
     ''' Height 20 gives 270. Parents are already doubled by the time a child is checked, so escalado
     ''' True divides them back by escala. A nested control counts only if its parent does and its
-    ''' own bottom lies within 26 of the parent's unscaled height.
+    ''' own unscaled bottom lies within 26 of the parent's unscaled height.
     ''' </summary>
     Private Shared Function LlegaAbajo(ByVal formulario As Form, ByVal objeto As Control, ByVal escala As Integer, ByVal escalado As Boolean) As Boolean
         If objeto.Parent Is formulario Then
@@ -159,6 +159,6 @@ Public Class HiRes
             End If
         End If
         If Not LlegaAbajo(formulario, objeto.Parent, escala, True) Then Return False
-        If objeto.Top + objeto.Height >= objeto.Parent.Height / escala - 26 Then Return True Else Return False
+        If (objeto.Top + objeto.Height) / If(escalado, escala, 1) >= objeto.Parent.Height / escala - 26 Then Return True Else Return False
     End Function
 End Class

@@ -98,6 +98,7 @@ Public Class Registry
     End Function
     Public Shared Function DeleteKey(ByVal rootKey As RootKey, ByVal keyName As String) As Integer
         Dim ret As Integer = WinApi.RegDeleteKey(rootKey, keyName)
+        Return ret
     End Function
     Public Shared Function SetString(ByVal rootKey As RootKey, ByVal keyName As String, ByVal valueName As String, ByVal valor As String) As Integer
         Dim ret As Integer = 0
@@ -180,8 +181,8 @@ Public Class Registry
         data_a = Split(data_s, vbNullChar)
 
         ' For stored "a\0b\0\0", Split gives {"a","b","",""}; the upper bound Length - 3 keeps the
-        ' first two entries.
-        ReDim data_ai(data_a.Length() - 3)
+        ' first two entries. A missing value gives {""}, and the bound -1 an empty array.
+        ReDim data_ai(Math.Max(data_a.Length() - 3, -1))
 
         For x As Integer = 0 To data_ai.Length() - 1
             data_ai(x) = data_a(x)
@@ -281,6 +282,7 @@ Public Class Registry
                 retstring(c) = ls.Item(c)
             Next
 
+            WinApi.RegCloseKey(hKey)
             Return retstring
         End If
 
@@ -335,6 +337,14 @@ Public Class Registry
             ' name_l and value_l are in/out lengths, so both are reset to 255 at the end of each
             ' pass.
             While WinApi.RegEnumValue(hKey, c, name_s, name_l, 0, type, value_s, value_l) <> ERROR_NO_MORE_ITEMS
+                ' A value longer than the buffer gives ERROR_MORE_DATA and its size in value_l, so
+                ' the same value is read again into a buffer that large.
+                If value_l > 255 Then
+                    name_s = Space(255)
+                    name_l = 255
+                    value_s = Space(value_l)
+                    WinApi.RegEnumValue(hKey, c, name_s, name_l, 0, type, value_s, value_l)
+                End If
                 name_s = Microsoft.VisualBasic.Left(name_s, name_l)
                 value_s = Microsoft.VisualBasic.Left(value_s, value_l)
                 valuebuf = System.Text.Encoding.Unicode.GetBytes(value_s)
@@ -362,6 +372,7 @@ Public Class Registry
                 resultado(c) = ls.Item(c)
             Next
 
+            WinApi.RegCloseKey(hKey)
             Return resultado
 
         End If
@@ -595,6 +606,7 @@ Public Class Registry
         If (WinApi.RegOpenKeyEx(root, clave, 0, KEY_ALL_ACCESS, hKey) = ERROR_SUCCESS) Then
             'Borramos el valor
             Dim ret As Integer = WinApi.RegDeleteValue(hKey, valor)
+            DeleteValue = (ret = ERROR_SUCCESS)
         End If
 
         If Not hKey = Nothing Then

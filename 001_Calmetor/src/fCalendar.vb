@@ -93,6 +93,7 @@ Public Class fCalendar
             k = False
         End Try
         If k = True Then ActiveTimes = CalReg.GetValue("ActiveTimes") Else ActiveTimes = CUInt(l)
+        If CalReg IsNot Nothing Then CalReg.Close()
         ' Padding to 8 hex digits fixes the byte positions. Digits 1-2 hold the end hour times
         ' two, digits 3-4 the start hour times two, digits 5-6 are not read, and digits 7-8 hold
         ' the working-day bits.

@@ -154,7 +154,7 @@ Public Class fColors
             CheckBoxEx8.Checked = False
         End Try
         ButtonEx8.BackColor = ColorFromHexString(myStringA)
-        rkHKLM.Close()
+        If rkHKLM IsNot Nothing Then rkHKLM.Close()
     End Sub
 
     ' Hides the Start Menu and everything

@@ -127,9 +127,11 @@ Public Class fInternet
             If InStr(OSType(), "2003") Then
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", True)
                 RegDir = RegKey.GetValue("Cache")
+                RegKey.Close()
             Else
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Internet Settings\Cache\Content", True)
                 RegDir = RegKey.GetValue("CachePath")
+                RegKey.Close()
             End If
             ' Matching "indow" without its first letter accepts both Windows and windows. Any path
             ' containing it counts as main memory, including the guest profile path written on
@@ -153,6 +155,7 @@ Public Class fInternet
             End If
             Dim RegPlatform As String
             RegPlatform = RegKey.GetValue("Platform")
+            RegKey.Close()
             ' The platform is read only from the key chosen above. CheckBoxEx1_Click writes
             ' Windows CE when unchecked and Windows NT 5.0 when checked, and only the first
             ' contains "CE".
@@ -182,6 +185,7 @@ Public Class fInternet
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.CreateSubKey("software\microsoft\inbox\settings")
                 Dim RegFont As String
                 RegFont = RegKey.GetValue("MsgListHeaderFont")
+                RegKey.Close()
                 ' The unchecked state writes Tahoma,80 and the checked state writes Tahoma,100.
                 ' Only the header font is tested for "80", with a case-insensitive compare. Any
                 ' failure reads as unchecked.
@@ -201,6 +205,7 @@ Public Class fInternet
             ' DirectCast does not convert, so it only succeeds when GetValue returns a boxed
             ' UInteger. Any other type throws, the Catch runs, and the box reads unchecked.
             Values = DirectCast(RegKey.GetValue("ClearTypeText"), UInteger)
+            RegKey.Close()
             If Val(Values.ToString) = 1 Then
                 CheckBoxEx2.Checked = True
             Else
@@ -217,6 +222,7 @@ Public Class fInternet
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\AvantGo", True)
                 ' A missing AvantGo key falls back to "Windows", so the box reads unchecked.
                 RegPath = RegKey.GetValue("DatabaseLocation")
+                RegKey.Close()
             Catch ex As Exception
                 RegPath = "Windows"
             End Try
@@ -237,6 +243,7 @@ Public Class fInternet
             ' is 0, so a missing value counts as absent.
             RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\access.co.jp\NetFront3\UAData0", True)
             RegPath = RegKey.GetValue("name")
+            RegKey.Close()
         Catch ex As Exception
             RegPath = ""
         End Try
@@ -252,6 +259,7 @@ Public Class fInternet
             Try
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\access.co.jp\NetFront3\UA", True)
                 Values = DirectCast(RegKey.GetValue("UAIndex"), UInteger)
+                RegKey.Close()
                 ' Slot 7 is the one CheckBoxEx5_Click fills in UAData7, and slot 6 belongs to
                 ' CheckBoxEx6. UAIndex holds one number, so at most one of the two boxes reads
                 ' checked.
@@ -281,6 +289,7 @@ Public Class fInternet
             Try
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\access.co.jp\NetFront3\BrowserPref", True)
                 RegPath = RegKey.GetValue("UseCustomUA")
+                RegKey.Close()
             Catch ex As Exception
                 RegPath = ""
             End Try
@@ -294,6 +303,7 @@ Public Class fInternet
                 'NetFront Check
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\access.co.jp\NetFront3\BrowserPref", True)
                 RegPath = RegKey.GetValue("CustomUAName")
+                RegKey.Close()
                 ' Q312461 appears only in the IE 6.0 string written by CheckBoxEx5_Click. Finding
                 ' it, in any case, means that custom agent is active.
                 If InStr(1, RegPath, "Q312461", CompareMethod.Text) <> 0 Then
@@ -308,6 +318,7 @@ Public Class fInternet
             ' Only exactly 8 reads as checked. CheckBoxEx7_Click writes 8 or 4.
             RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Internet Settings", True)
             Values = DirectCast(RegKey.GetValue("MaxConnectionsPerServer"), UInteger)
+            RegKey.Close()
             If Val(Values.ToString) = 8 Then
                 CheckBoxEx7.Checked = True
             Else
@@ -322,6 +333,7 @@ Public Class fInternet
             RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Internet Settings", True)
             ' This is inverted: a value of 0 means SSL pages are cached, so the box is checked.
             Values = DirectCast(RegKey.GetValue("DisableCachingOfSSLPages"), UInteger)
+            RegKey.Close()
             If Val(Values.ToString) = 0 Then
                 CheckBoxEx10.Checked = True
             Else
@@ -335,6 +347,7 @@ Public Class fInternet
             ' This is inverted for a "Turn Off" caption: 0 checks the box. CheckBoxEx11_Click
             ' writes 0 when checked and 1 when unchecked.
             Values = DirectCast(RegKey.GetValue("Security_RunActiveXControls"), UInteger)
+            RegKey.Close()
             If Val(Values.ToString) = 0 Then
                 CheckBoxEx11.Checked = True
             Else
@@ -348,6 +361,7 @@ Public Class fInternet
             ' This uses the same inversion as ActiveX: 0 means the "Turn Off Scripting" box is
             ' checked.
             Values = DirectCast(RegKey.GetValue("Security_RunScripts"), UInteger)
+            RegKey.Close()
             If Val(Values.ToString) = 0 Then
                 CheckBoxEx12.Checked = True
             Else
@@ -359,6 +373,7 @@ Public Class fInternet
         Try
             RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\Main", True)
             Values = DirectCast(RegKey.GetValue("ShowScriptErrors"), UInteger)
+            RegKey.Close()
             If Val(Values.ToString) = 1 Then
                 CheckBoxEx13.Checked = True
             Else
@@ -372,10 +387,17 @@ Public Class fInternet
 
         If CheckBoxEx8.Enabled = True Then
             'save eMail Attachment in
-            RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\MAPI", True)
-            sPath = RegKey.GetValue("AttachPath")
-            RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Inbox\Settings", True)
-            supp = DirectCast(RegKey.GetValue("AttsOnCard"), UInteger)
+            Try
+                ' A missing MAPI or Inbox settings key reads as attachments kept in RAM.
+                RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\MAPI", True)
+                sPath = RegKey.GetValue("AttachPath")
+                RegKey.Close()
+                RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Inbox\Settings", True)
+                supp = DirectCast(RegKey.GetValue("AttsOnCard"), UInteger)
+                RegKey.Close()
+            Catch ex As Exception
+                sPath = "Windows"
+            End Try
             CheckBoxEx8.Checked = False
             If InStr(1, sPath, "indow", CompareMethod.Text) <> 0 Then
                 CheckBoxEx8.Checked = False
@@ -401,6 +423,7 @@ Public Class fInternet
         Try
             RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("Comm\Tcpip\Parms", True)
             Values = DirectCast(RegKey.GetValue("TcpWindowSize"), UInteger)
+            RegKey.Close()
             ' Only exactly 65535 reads as checked. Unchecking writes 32768, which reads unchecked.
             If Val(Values.ToString()) = 65535 Then
                 CheckBoxEx9.Checked = True
@@ -417,6 +440,7 @@ Public Class fInternet
             Try
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Network")
                 Values = DirectCast(RegKey.GetValue("Hide"), UInteger)
+                RegKey.Close()
                 If Val(Values.ToString) = 0 Then
                     CheckBoxEx17.Checked = True
                 Else
@@ -435,6 +459,7 @@ Public Class fInternet
         Try
             RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Inbox", True)
             Values = DirectCast(RegKey.GetValue("ForceOffSSL"), UInteger)
+            RegKey.Close()
             If Val(Values.ToString) = 1 Then
                 CheckBoxEx15.Checked = True
             Else
@@ -448,6 +473,7 @@ Public Class fInternet
             Try
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("Drivers\BuiltIn\ZeroConfig", True)
                 RegPath = RegKey.GetValue("Dll")
+                RegKey.Close()
             Catch ex As Exception
                 RegPath = ""
             End Try
@@ -579,10 +605,12 @@ Public Class fInternet
                 RegKey.SetValue("Version", "MSIE 6.0")
                 RegKey.SetValue("Default", "Mozilla/4.0")
                 RegKey.SetValue("Platform", "Windows NT 5.0")
+                RegKey.Close()
 
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Internet Settings\User Agent", True)
                 RegKey.SetValue("Version", "MSIE 6.0")
                 RegKey.SetValue("Platform", "Windows NT 5.0")
+                RegKey.Close()
 
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Internet Settings\User Agent\Post Platform", True)
                 RegKey.DeleteValue("PPC; 240x320")
@@ -592,6 +620,7 @@ Public Class fInternet
                 RegKey.SetValue("Version", "MSIE 6.0")
                 RegKey.SetValue("Default", "Mozilla/4.0")
                 RegKey.SetValue("Platform", "Windows NT 5.0")
+                RegKey.Close()
 
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Internet Settings\User Agent\Post Platform", True)
                 RegKey.SetValue("PPC", "")
@@ -603,10 +632,12 @@ Public Class fInternet
                 RegKey.SetValue("Version", "MSIE 6.0")
                 RegKey.SetValue("Default", "Mozilla/4.0")
                 RegKey.SetValue("Platform", "Windows CE")
+                RegKey.Close()
 
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Internet Settings\User Agent", True)
                 RegKey.SetValue("Version", "MSIE 4.01")
                 RegKey.SetValue("Platform", "Windows CE")
+                RegKey.Close()
 
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Internet Settings\User Agent\Post Platform", True)
                 RegKey.SetValue("PPC; 240x320", "")
@@ -616,6 +647,7 @@ Public Class fInternet
                 RegKey.SetValue("Version", "MSIE 3.02")
                 RegKey.SetValue("Default", "Mozilla/2.0")
                 RegKey.SetValue("Platform", "Windows CE")
+                RegKey.Close()
 
                 RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Internet Settings\User Agent\Post Platform", True)
                 RegKey.SetValue("PPC", "240x320")
@@ -658,6 +690,7 @@ Public Class fInternet
 
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\access.co.jp\NetFront3\UA", True)
                 RegKey.SetValue("UAIndex", 7)
+                RegKey.Close()
 
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\access.co.jp\NetFront3\UAData7", True)
                 RegKey.SetValue("AppCodeName", "Mozilla")
@@ -700,6 +733,7 @@ Public Class fInternet
 
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\access.co.jp\NetFront3\UA", True)
                 RegKey.SetValue("UAIndex", 6)
+                RegKey.Close()
 
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\access.co.jp\NetFront3\UAData6", True)
                 RegKey.SetValue("AppCodeName", "Mozilla")
@@ -709,10 +743,12 @@ Public Class fInternet
                 RegKey.SetValue("name", "Calmetor-PIE")
                 RegKey.SetValue("Platform", "Windows CE")
                 RegKey.SetValue("UA", "Mozilla/4.0 (compatible; MSIE 4.01; Windows CE; PPC; 240x320) 4.01")
+                RegKey.Close()
 
             Else
                 RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\access.co.jp\NetFront3\UA", True)
                 RegKey.SetValue("UAIndex", 0)
+                RegKey.Close()
             End If
             Exit Sub
         End If
@@ -871,19 +907,18 @@ Public Class fInternet
     End Sub
 
     ''' <summary>
-    ''' Val reads leading digits, so "3389abc" gives 3389, and "abc", 0 or a negative number is
-    ''' refused. CInt rounds fractions, so "3389.6" becomes 3390. It throws OverflowException beyond
-    ''' the Integer range.
+    ''' Val reads leading digits, so "3389abc" gives 3389, and "abc", 0, a negative number or one
+    ''' above 65535 is refused. CInt rounds fractions, so "3389.6" becomes 3390.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
-        If Val(TextBox1.Text) > 0 Then
+        If Val(TextBox1.Text) > 0 And Val(TextBox1.Text) <= 65535 Then
             Dim Iport As Integer = CInt(Val(TextBox1.Text))
             Registry.SetInt(Registry.RootKey.CurrentUser, "Software\Microsoft\Terminal Server Client\Default", "Server Port", Iport)
         Else
             If mGeneral.SiTrad Then
-                MsgBox("Lo siento, El valor del Puerto tiene que ser mayor que 0.")
+                MsgBox("Lo siento, El valor del Puerto tiene que ser mayor que 0 y menor que 65536.")
             Else
-                MsgBox("Sorry, Port value should be a number greater than 0")
+                MsgBox("Sorry, Port value should be a number greater than 0 and less than 65536")
             End If
         End If
 
@@ -1148,19 +1183,24 @@ Public Class fInternet
         If CheckBoxEx8.Checked = True Then
             RegKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Inbox\Attachments", True)
             Dim AttsDir As String = RegKey.GetValue("AttsDir")
+            RegKey.Close()
             Dim RegDir As String = "\" & ComboBox3.Text & "\" & AttsDir
             'Cambia Lugar
             RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\MAPI", True)
             RegKey.SetValue("AttachPath", RegDir)
+            RegKey.Close()
             RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Inbox\Settings", True)
             RegKey.SetValue("AttsOnCard", 1)
+            RegKey.Close()
 
         Else
 
             RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\MAPI", True)
             RegKey.SetValue("AttachPath", "\Windows\Messaging\Attachments")
+            RegKey.Close()
             RegKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Inbox\Settings", True)
             RegKey.SetValue("AttsOnCard", 0)
+            RegKey.Close()
             ComboBox3.Text = "Windows"
 
         End If
@@ -1236,6 +1276,7 @@ Public Class fInternet
         Else
             RegKey.SetValue("TcpWindowSize", 32768)
         End If
+        RegKey.Close()
         RegChd = True
     End Sub
 

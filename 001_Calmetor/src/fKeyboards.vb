@@ -195,6 +195,7 @@ Partial Public Class fKeyboards
         'Encuentra Keyboard predeterminado
         tecla = OpenNETCF.Win32.Registry.CurrentUser.CreateSubKey("ControlPanel\Sip")
         Dim keyboard As String = CStr(tecla.GetValue("DefaultIm"))
+        tecla.Close()
         ' DefaultIm is compared upper-cased and with trailing blanks trimmed, so the lower-case
         ' GUIDs written by the click handlers still match. A value matching none of these cases
         ' leaves every Default box unchecked.
@@ -217,6 +218,7 @@ Partial Public Class fKeyboards
         If CheckBoxEx6.Enabled = True Then
             tecla = OpenNETCF.Win32.Registry.ClassesRoot.OpenSubKey("CLSID\{42429690-AE04-11D0-A4F8-00AA00A749B9}\IsSIPInputMethod", True)
             Valor = tecla.GetValue("Default")
+            tecla.Close()
             ' Val turns "1" into 1 for a shown method. "0", an empty string, or any other text
             ' reads as hidden.
             If Val(Valor) = 1 Then
@@ -231,6 +233,7 @@ Partial Public Class fKeyboards
             Try
                 tecla = OpenNETCF.Win32.Registry.ClassesRoot.OpenSubKey("CLSID\{42429691-AE04-11D0-A4F8-00AA00A749B9}\IsSIPInputMethod", True)
                 Valor = tecla.GetValue("Default")
+                tecla.Close()
                 If Val(Valor) = 1 Then
                     CheckBoxEx7.Checked = True
                 Else
@@ -247,6 +250,7 @@ Partial Public Class fKeyboards
             Try
                 tecla = OpenNETCF.Win32.Registry.ClassesRoot.OpenSubKey("CLSID\{F0034DD0-2AD4-11d1-9CB0-E84BE8000000}\IsSIPInputMethod", True)
                 Valor = tecla.GetValue("Default")
+                tecla.Close()
                 If Val(Valor) = 1 Then
                     CheckBoxEx8.Checked = True
                 Else
@@ -261,6 +265,7 @@ Partial Public Class fKeyboards
             Try
                 tecla = OpenNETCF.Win32.Registry.ClassesRoot.OpenSubKey("CLSID\{903D7A20-A2E9-11D2-9272-00A0C919143A}\IsSIPInputMethod", True)
                 Valor = tecla.GetValue("Default")
+                tecla.Close()
                 If Val(Valor) = 1 Then
                     CheckBoxEx9.Checked = True
                 Else
@@ -275,6 +280,7 @@ Partial Public Class fKeyboards
             Try
                 tecla = OpenNETCF.Win32.Registry.ClassesRoot.OpenSubKey("CLSID\{D6781318-631F-443f-BF99-A13AF04ACEEC}\IsSIPInputMethod", True)
                 Valor = tecla.GetValue("Default")
+                tecla.Close()
                 If Val(Valor) = 1 Then
                     CheckBoxEx10.Checked = True
                 Else
@@ -303,6 +309,7 @@ Partial Public Class fKeyboards
         ' the skin option greyed out.
         If InStr(OSType, "2003") Then
             If OSType() = "WM2003" Then
+                tecla.Close()
                 tecla = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("MUI", True)
                 Valor1 = tecla.GetValue("Enable")
                 If CheckLang.ToUpper = "ENG" Or CheckLang.ToUpper = "SPA" Then
@@ -543,7 +550,7 @@ Partial Public Class fKeyboards
                     MsgBox("Warning: This program does not support your Pocket PC" & Chr(13) & _
                            "Please contact Author by email.", MsgBoxStyle.Critical)
             End Select
-            Teclado.Close()
+            If Teclado IsNot Nothing Then Teclado.Close()
         End If
     End Sub
 
@@ -599,7 +606,7 @@ Partial Public Class fKeyboards
                     MsgBox("Warning: This program does not support your Pocket PC" & Chr(13) & _
                            "Please contact Author by email.", MsgBoxStyle.Critical)
             End Select
-            Teclado.Close()
+            If Teclado IsNot Nothing Then Teclado.Close()
         End If
     End Sub
 
@@ -645,7 +652,7 @@ Partial Public Class fKeyboards
                            "Please contact Author by email.", MsgBoxStyle.Critical)
             End Select
         End If
-        Teclado.Close()
+        If Teclado IsNot Nothing Then Teclado.Close()
     End Sub
 
     Private Sub CheckBoxEx4_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx4.CheckStateChanged
@@ -689,7 +696,7 @@ Partial Public Class fKeyboards
                            "Please contact Author by email.", MsgBoxStyle.Critical)
             End Select
         End If
-        Teclado.Close()
+        If Teclado IsNot Nothing Then Teclado.Close()
     End Sub
 
     Private Sub CheckBoxEx5_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx5.CheckStateChanged
@@ -733,7 +740,7 @@ Partial Public Class fKeyboards
                            "Please contact Author by email.", MsgBoxStyle.Critical)
             End Select
         End If
-        Teclado.Close()
+        If Teclado IsNot Nothing Then Teclado.Close()
     End Sub
 
     Private Sub CheckBoxEx6_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxEx6.CheckStateChanged
@@ -871,6 +878,7 @@ Partial Public Class fKeyboards
         'SIP Skin is stored in HKLM\MUI (DWORD:1=> Skin)
         Dim Teclado As OpenNETCF.Win32.RegistryKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("MUI")
         Teclado.SetValue("Enable", 1)
+        Teclado.Close()
         ' On 2003SE the resolution-specific skin files are handled by KeySkin2003, and this
         ' handler stops there.
         If InStr(OSType, "2003SE") Then
@@ -915,6 +923,7 @@ Partial Public Class fKeyboards
                 Else
                     MsgBox("The Skin is currently in use!", MsgBoxStyle.Critical)
                 End If
+                Exit Sub
             End Try
         Else
             ' A previous removal may have left _temp.bak behind. It has to go before File.Move
@@ -957,7 +966,6 @@ Partial Public Class fKeyboards
                 MsgBox("Skin have been disabled, a soft reset is needed!", MsgBoxStyle.Information)
             End If
         End If
-        Teclado.Close()
         ' The soft reset runs after both apply and remove, because the labels on the Skin tab
         ' state the change needs one. The Exit Sub paths above return without resetting.
         ResetPocketPC()

@@ -87,6 +87,7 @@ Public Class fSecurity
             Else
                 CheckBoxEx1.Checked = True
             End If
+            Key.Close()
         End If
 
         Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\About")
@@ -97,6 +98,7 @@ Public Class fSecurity
             'No Esta oculto
             CheckBoxEx2.Checked = False
         End If
+        Key.Close()
 
         Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Owner")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
@@ -106,6 +108,7 @@ Public Class fSecurity
             'No Esta oculto
             CheckBoxEx3.Checked = False
         End If
+        Key.Close()
 
         Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Buttons")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
@@ -115,6 +118,7 @@ Public Class fSecurity
             'No Esta oculto
             CheckBoxEx4.Checked = False
         End If
+        Key.Close()
 
         Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Menus")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
@@ -124,6 +128,7 @@ Public Class fSecurity
             'No Esta oculto
             CheckBoxEx5.Checked = False
         End If
+        Key.Close()
 
         Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Today")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
@@ -133,6 +138,7 @@ Public Class fSecurity
             'No Esta oculto
             CheckBoxEx6.Checked = False
         End If
+        Key.Close()
 
         Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Password")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
@@ -142,6 +148,7 @@ Public Class fSecurity
             'No Esta oculto
             CheckBoxEx7.Checked = False
         End If
+        Key.Close()
 
         Key = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("ControlPanel\Connections")
         If Val(CType(Key.GetValue("Hide"), UInt32).ToString) = 1 Then
@@ -151,6 +158,7 @@ Public Class fSecurity
             'No Esta oculto
             CheckBoxEx8.Checked = False
         End If
+        Key.Close()
 
         ' Beam is read only when the OS major version is 4 or higher. Below that its box is
         ' cleared and disabled, so its Click handler cannot run there.
@@ -163,6 +171,7 @@ Public Class fSecurity
                 'No Esta oculto
                 CheckBoxEx9.Checked = False
             End If
+            Key.Close()
         Else
             CheckBoxEx9.Checked = False
             CheckBoxEx9.ForeColor = Color.Gray
@@ -177,6 +186,7 @@ Public Class fSecurity
             'No Esta oculto
             CheckBoxEx10.Checked = False
         End If
+        Key.Close()
 
     End Function
 

@@ -34,9 +34,11 @@ Partial Public Class fSystem
             ' Trailing spaces are trimmed from the combo text before it is stored as a font name.
             ' OOMFnt is not renamed in either branch.
             ParentKey.SetValue("Nm", ComboBox1.Text.TrimEnd())
+            ParentKey.Close()
 
             ParentKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\GWE\Menu\BarFnt")
             ParentKey.SetValue("Nm", ComboBox1.Text.TrimEnd())
+            ParentKey.Close()
 
             ParentKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\GWE\Menu\PopFnt")
             ParentKey.SetValue("Nm", ComboBox1.Text.TrimEnd())
@@ -44,9 +46,11 @@ Partial Public Class fSystem
         Else
             ParentKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\GDI\SYSFNT")
             ParentKey.SetValue("Nm", "Tahoma")
+            ParentKey.Close()
 
             ParentKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\GWE\Menu\BarFnt")
             ParentKey.SetValue("Nm", "Tahoma")
+            ParentKey.Close()
 
             ParentKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\GWE\Menu\PopFnt")
             ParentKey.SetValue("Nm", "Tahoma")
@@ -284,6 +288,7 @@ Partial Public Class fSystem
                     temp1 = 800
                     ParentKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\GWE\OOMFNT")
                     temp = DirectCast(ParentKey.GetValue("Ht"), UInteger)
+                    ParentKey.Close()
 
                     ParentKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\GDI\SYSFNT")
                     ParentKey.SetValue("Ht", 900)
@@ -305,6 +310,7 @@ Partial Public Class fSystem
                     ' Restores SYSFNT height from the OOMFNT height. This read must come before
                     ' SYSFNT is reopened, because ParentKey is reused for each key.
                     temp = DirectCast(ParentKey.GetValue("Ht"), UInteger)
+                    ParentKey.Close()
 
                     ParentKey = OpenNETCF.Win32.Registry.LocalMachine.CreateSubKey("SYSTEM\GDI\SYSFNT")
                     ParentKey.SetValue("Ht", temp)
@@ -469,6 +475,7 @@ Partial Public Class fSystem
             ' BKL1: is only written when strOEM contains "e75", ignoring case. InStr returns a
             ' 1-based position, or 0 when the text is absent.
             If InStr(1, strOEM, "e75", CompareMethod.Text) > 0 Then ParentKey.SetValue("BKL1:", 0)
+            ParentKey.Close()
 
 
             ' The GUID key is set to 0 here and to 4 on revert, while the parent key's Default is
@@ -484,9 +491,9 @@ Partial Public Class fSystem
             ParentKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\Control\Power\State\Resuming", True)
             ParentKey.SetValue("Default", 2)
             If InStr(1, strOEM, "e75", CompareMethod.Text) > 0 Then ParentKey.SetValue("BKL1:", 4)
+            ParentKey.Close()
 
-            ' ParentKey now points at the GUID key, so the Close after End If closes only this
-            ' one.
+            ' The Resuming key is closed above, and the Close after End If closes the GUID key.
             ParentKey = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\Control\Power\State\Resuming\{EB91C7C9-8BF6-4a2d-9AB8-69724EED97D1}", True)
             ParentKey.SetValue("Default", 4)
 
@@ -521,10 +528,12 @@ Partial Public Class fSystem
             Try
                 Cursor.Current = Cursors.WaitCursor
                 ' Extracts only TwkCL.exe from the resource archive into the startup folder. An
-                ' IOException ends the handler quietly, leaving the box checked.
+                ' IOException ends the handler quietly, with the box unticked again.
                 Unzip(AppPath() & "\twkres.twk", StartUpPath(), "TwkCL.exe")
                 Cursor.Current = Cursors.Default
             Catch IOErr As System.IO.IOException
+                Cursor.Current = Cursors.Default
+                CheckBoxEx14.Checked = False
                 Exit Sub
             End Try
         Else

@@ -65,16 +65,18 @@ Public Class fVGA
         ' SysLang is shown in hex, e.g. 1033 gives "409". A zero value falls back to
         ' nls\DefaultLCID.
         Dim vval As UInteger = DirectCast(rk.GetValue("SysLang"), UInteger)
+        rk.Close()
         vLang = Trim(Hex(Convert.ToInt32(vval)).ToString)
         If Len(vLang) = 0 OrElse vval = 0 Then
             rk = OpenNETCF.Win32.Registry.LocalMachine.OpenSubKey("nls")
             Dim vval1 As UInteger = DirectCast(rk.GetValue("DefaultLCID"), UInteger)
+            rk.Close()
             vLang = Trim(Hex(Convert.ToInt32(vval1)).ToString)
         End If
         ' Pads short codes to four digits, e.g. "409" becomes "0409"; longer codes are kept and
         ' then rejected on Apply.
         If Len(vLang) <= 3 Then vLang = vLang.PadLeft(4, "0"c)
-        Label2.Text = "Language Code: " & vLang
+        Label2.Text = Label2.Text & " " & vLang
 
     End Sub
     Private Sub fVGA_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
@@ -196,9 +198,12 @@ Public Class fVGA
             Else
                 ' Install path: hi_res.mui is extracted from twkres.twk into the program's folder,
                 ' then renamed to the language-specific name.
-                Unzip(AppPath() & "\twkres.twk", _filepath, "hi_res.mui")
-                myFile = _filepath & "\" & "hi_res.mui"
-                System.IO.File.Move(myFile, _filepath & "\" & _filename & "." & vLang & ".MUI")
+                Try
+                    Unzip(AppPath() & "\twkres.twk", _filepath, "hi_res.mui")
+                    myFile = _filepath & "\" & "hi_res.mui"
+                    System.IO.File.Move(myFile, _filepath & "\" & _filename & "." & vLang & ".MUI")
+                Catch ex As Exception
+                End Try
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                 If System.IO.File.Exists(_filepath & "\" & _filename & "." & vLang & ".MUI") Then
                     If SiTrad Then

@@ -59,6 +59,16 @@ Public Class ColorsTests
     End Sub
 
     <Fact>
+    Public Sub Without_the_colour_key_every_row_opens_unticked_and_white()
+        Registry.DeleteKey(HKEY_LOCAL_MACHINE, Colores)
+        Dim f As New fColors
+        f.Show()
+        Assert.False(f.CheckBoxEx2.Checked Or f.CheckBoxEx4.Checked Or f.CheckBoxEx8.Checked)
+        Assert.Equal(Drawing.Color.White.ToArgb(), f.ButtonEx4.BackColor.ToArgb())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Pocket_PC_2002_has_no_start_menu_font_and_keeps_the_dots_also_in_value_0()
         Ajuste("OSVersion", "3.0.11171")
         Ajuste("UILanguage", "0x0C0A")

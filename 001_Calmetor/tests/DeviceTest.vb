@@ -2,14 +2,19 @@
 
 ''' <summary>
 ''' Each test starts from the device as it was when the run began: its registry, its settings and
-''' the files of its folders, with the program's shared state as it starts.
+''' the files of its folders, with the program's shared state as it starts. An exception a screen
+''' throws into the message loop (as from its Load) fails the test.
 ''' </summary>
 Public MustInherit Class DeviceTest
+    Implements IDisposable
     Shared ReadOnly dispositivo As String = If(Environment.GetEnvironmentVariable("COREDLL_DIR"), ".")
     Shared ReadOnly carpetas() As String = {"\Windows", "\My Documents", "\Storage Card"}
     Shared semilla As Dictionary(Of String, Byte())
+    ReadOnly fallos As New List(Of Exception)
+    ReadOnly alFallar As Threading.ThreadExceptionEventHandler = Sub(s, e) fallos.Add(e.Exception)
 
     Protected Sub New()
+        AddHandler Application.ThreadException, alFallar
         Dim archivos As New Dictionary(Of String, Byte())
         For Each nombre As String In New String() {"registry.txt", "device.ini"}
             archivos(Path.Combine(dispositivo, nombre)) = Nothing
@@ -34,6 +39,11 @@ Public MustInherit Class DeviceTest
         Calmetor.mGeneral.vTodo = False
         Calmetor.mGeneral._filepath = ""
         Calmetor.mGeneral._filename = ""
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, alFallar
+        Assert.Empty(fallos)
     End Sub
 
     ''' <summary>A user's click: a check box toggles, then its Click handlers run.</summary>

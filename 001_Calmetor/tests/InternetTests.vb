@@ -155,7 +155,7 @@ Public Class InternetTests
             Assert.Equal("4000", f.TextBox1.Text)
             f.TextBox1.Text = ""
             Clic(f.Button1)
-            Assert.Equal(New String() {"Sorry, Port value should be a number greater than 0"}, d.Mensajes)
+            Assert.Equal(New String() {"Sorry, Port value should be a number greater than 0 and less than 65536"}, d.Mensajes)
             Assert.Equal(4000, Registry.GetInt(HKEY_CURRENT_USER, TS, "Server Port"))
             Clic(f.PictureBox5)
             Assert.Equal("3389", f.TextBox1.Text)
@@ -176,7 +176,7 @@ Public Class InternetTests
             Assert.Equal("Letras Pequeñas en PIE", f.CheckBox1.Text)
             f.TextBox1.Text = ""
             Clic(f.Button1)
-            Assert.Equal(New String() {"Lo siento, El valor del Puerto tiene que ser mayor que 0."}, d.Mensajes)
+            Assert.Equal(New String() {"Lo siento, El valor del Puerto tiene que ser mayor que 0 y menor que 65536."}, d.Mensajes)
             f.Close()
         End Using
     End Sub
@@ -191,8 +191,9 @@ Public Class InternetTests
         Registry.DeleteKey(HKEY_LOCAL_MACHINE, "Drivers\BuiltIn\ZeroConfig")
         Registry.DeleteValue(HKEY_LOCAL_MACHINE, "Software\Microsoft\Internet Explorer\Navigation", "4-Way Nav")
         Registry.DeleteKey(HKEY_CURRENT_USER, "Software\AvantGo")
+        Registry.DeleteKey(HKEY_CURRENT_USER, "SOFTWARE\Microsoft\MAPI")
         f = Reabre(f)
-        Assert.False(f.CheckBoxEx16.Enabled OrElse f.CheckBoxEx18.Enabled OrElse f.CheckBoxEx4.Checked)
+        Assert.False(f.CheckBoxEx16.Enabled OrElse f.CheckBoxEx18.Enabled OrElse f.CheckBoxEx4.Checked OrElse f.CheckBoxEx8.Checked)
 
         ' Pocket PC 2002 keeps its user agent and cache folders in the older keys.
         Ajuste("OSVersion", "3.0.11171")

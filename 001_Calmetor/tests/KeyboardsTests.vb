@@ -55,6 +55,19 @@ Public Class KeyboardsTests
     End Sub
 
     <Fact>
+    Public Sub On_a_language_it_does_not_know_unticking_the_default_only_warns()
+        Ajuste("UILanguage", "0x0411")
+        Using d As New Dialogos
+            Dim f As fKeyboards = Abre()
+            Clic(f.CheckBoxEx1)
+            Clic(f.CheckBoxEx1)
+            f.Close()
+            Assert.StartsWith("Warning: This program does not support your Pocket PC", d.Mensajes.Single())
+        End Using
+        Assert.Equal(Letras, Cu(Sip, "DefaultIm"))
+    End Sub
+
+    <Fact>
     Public Sub Show_rows_write_IsSIPInputMethod_and_keep_default_and_shown_together()
         Using d As New Dialogos
             Dim f As fKeyboards = Abre()
@@ -143,7 +156,25 @@ Public Class KeyboardsTests
     End Sub
 
     <Fact>
-    Public Sub A_held_backup_stops_the_removal_until_a_soft_reset()
+    Public Sub A_skin_file_in_use_is_reported_and_no_reset_follows()
+        Ajuste("OSVersion", "4.20.1081")
+        Dim n As Integer = Arranques()
+        Using d As New Dialogos
+            Dim f As fKeyboards = Abre()
+            Using New FileStream("\Windows\msim.dll.0409.mui", FileMode.Create, FileAccess.Write, FileShare.None)
+                Clic(f.CheckBoxEx11)
+            End Using
+            f.Close()
+            Assert.Equal("The Skin is currently in use!", d.Mensajes.Single())
+        End Using
+        Assert.Equal(n, Arranques())
+    End Sub
+
+    <Theory>
+    <InlineData("", "msim.96.dll.0409.mui")>
+    <InlineData("4.20.1081", "msim.dll.0409.mui")>
+    Public Sub A_held_backup_stops_the_removal_until_a_soft_reset(ByVal os As String, ByVal piel As String)
+        If os <> "" Then Ajuste("OSVersion", os)
         Using d As New Dialogos
             Dim f As fKeyboards = Abre()
             Clic(f.CheckBoxEx11)
@@ -153,7 +184,7 @@ Public Class KeyboardsTests
             Clic(f.CheckBoxEx11)
             f.Close()
             Assert.Equal("To disable the keyboard skin a soft reset is needed!", d.Mensajes.Last())
-            Assert.True(File.Exists("\Windows\msim.96.dll.0409.mui"))
+            Assert.True(File.Exists("\Windows\" & piel))
             Assert.Equal(n, Arranques())
         End Using
     End Sub

@@ -28,6 +28,22 @@ Public Class RegistryTests
         Assert.False(ExisteValor(RootKey.CurrentUser, Clave, "Numero"))
         Assert.Equal(0, GetInt(RootKey.CurrentUser, Clave, "Numero"))
         Assert.Equal("", GetString(RootKey.CurrentUser, Clave, "Nada"))
+        Assert.Empty(GetStringMulti(RootKey.CurrentUser, Clave, "Nada"))
         Assert.False(ExisteClave(RootKey.CurrentUser, Clave & "\Nada"))
+    End Sub
+
+    <Fact>
+    Public Sub A_value_longer_than_255_bytes_is_listed_whole()
+        Dim largo(299) As Byte
+        For x As Integer = 0 To largo.Length - 1
+            largo(x) = CByte(x Mod 200)
+        Next
+        SetBinary(RootKey.CurrentUser, Clave, "Largo", largo)
+        SetInt(RootKey.CurrentUser, Clave, "Numero", 7)
+
+        Dim valores() As valor_registro = ListValues(RootKey.CurrentUser, Clave)
+        Assert.Equal(New String() {"Largo", "Numero"}, valores.Select(Function(v) v.nombre).ToArray())
+        Assert.Equal(largo, valores(0).data)
+        Assert.Equal(7, BitConverter.ToInt32(valores(1).data, 0))
     End Sub
 End Class
