@@ -138,7 +138,7 @@ Public Class FOpenFTWK
         Me.Capture = True
         Dim hwnd As IntPtr = GetCapture()
         Me.Capture = False
-        SHFullScreen(hwnd, 32)
+        SHFullScreen(hwnd, SHFS_HIDESTARTICON)
     End Function
 
 

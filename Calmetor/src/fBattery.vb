@@ -75,13 +75,12 @@ Partial Public Class fBattery
     End Sub
 
     Function HideStart() As Object
-        Dim lh As IntPtr
         ' Taking mouse capture makes GetCapture return this form's window handle. Capture is
         ' released at once, so input is not held, and then the handle goes to SHFullScreen.
         Me.Capture = True
-        lh = GetCapture()
+        Dim hwnd As IntPtr = GetCapture()
         Me.Capture = False
-        SHFullScreen(lh, 32)
+        SHFullScreen(hwnd, SHFS_HIDESTARTICON)
     End Function
 
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick

@@ -162,10 +162,9 @@ Public Class fColors
         ' Taking mouse capture and reading it back through GetCapture yields this form's window
         ' handle. Capture is released again before SHFullScreen is called with that handle.
         Me.Capture = True
-        Dim retval As System.IntPtr
-        retval = GetCapture()
+        Dim hwnd As IntPtr = GetCapture()
         Me.Capture = False
-        SHFullScreen(retval, 32)
+        SHFullScreen(hwnd, SHFS_HIDESTARTICON)
     End Function
 
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick

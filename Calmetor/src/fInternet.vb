@@ -554,9 +554,9 @@ Public Class fInternet
     ''' </summary>
     Function HideStart()
         Capture = True
-        Dim Capt As IntPtr = GetCapture()
+        Dim hwnd As IntPtr = GetCapture()
         Capture = False
-        SHFullScreen(Capt, 32) 'This hides the start icon
+        SHFullScreen(hwnd, SHFS_HIDESTARTICON)
     End Function
 
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick

@@ -395,9 +395,9 @@ Partial Public Class fKeyboards
     ''' </summary>
     Public Function HideStart() As Object
         Me.Capture = True
-        Dim hWndPlace As IntPtr = GetCapture()
+        Dim hwnd As IntPtr = GetCapture()
         Me.Capture = False
-        SHFullScreen(hWndPlace, 32)
+        SHFullScreen(hwnd, SHFS_HIDESTARTICON)
     End Function
 
     ''' <summary>

@@ -192,14 +192,13 @@ Public Class fSecurity
 
     ''' <summary>
     ''' Hides the Start icon on this form's title bar. Setting Capture makes this form the capture
-    ''' window, so GetCapture returns its native handle, and Capture is released right away. 32 is
-    ''' SHFS_HIDESTARTICON.
+    ''' window, so GetCapture returns its native handle, and Capture is released right away.
     ''' </summary>
     Public Function HideStart()
         Me.Capture = True
-        Dim handle As IntPtr = GetCapture()
+        Dim hwnd As IntPtr = GetCapture()
         Me.Capture = False
-        SHFullScreen(handle, 32)
+        SHFullScreen(hwnd, SHFS_HIDESTARTICON)
     End Function
 
     ''' <summary>

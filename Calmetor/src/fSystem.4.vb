@@ -42,11 +42,11 @@ Partial Public Class fSystem
         ' Briefly taking mouse capture makes this form's window the capture window, so GetCapture
         ' returns its handle; capture is released before the handle is used.
         Me.Capture = True
-        Dim test As IntPtr = mGeneral.GetCapture
+        Dim hwnd As IntPtr = mGeneral.GetCapture
         Me.Capture = False
         ' The handle passed here is the form's own window; per the screen's purpose, this call
         ' hides the Start icon.
-        mGeneral.SHFullScreen(test, 32)
+        mGeneral.SHFullScreen(hwnd, SHFS_HIDESTARTICON)
 
     End Function
 

@@ -98,9 +98,9 @@ Public Class fVGA
     ''' </summary>
     Function HideStart()
         Me.Capture = True
-        Dim w As IntPtr : HideStart = Nothing : w = GetCapture()
+        Dim hwnd As IntPtr = GetCapture()
         Me.Capture = False
-        SHFullScreen(w, 32)
+        SHFullScreen(hwnd, SHFS_HIDESTARTICON)
     End Function
 
 

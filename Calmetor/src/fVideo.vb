@@ -86,9 +86,9 @@ Public Class fVideo
         ' Taking capture for a moment lets GetCapture return this form's window handle. Capture is
         ' released before SHFullScreen is called.
         Me.Capture = True
-        Dim x As IntPtr = GetCapture()
+        Dim hwnd As IntPtr = GetCapture()
         Me.Capture = False
-        SHFullScreen(x, 32)
+        SHFullScreen(hwnd, SHFS_HIDESTARTICON)
     End Function
 
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
