@@ -87,9 +87,6 @@ Partial Public Class fSystem
                 Me.Text = nom
         End Select
     End Sub
-End Class
-
-Partial Public Class fSystem
 
     Private Sub SPATrad()
         TabPage1.Text = "Colección 1"
